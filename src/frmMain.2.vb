@@ -52,11 +52,11 @@ Partial Public Class frmMain
             Me.c_MyObjs = New Collection
 
             ' url.txt holds two lines per item, a settings line and then a URL line. They are read
-            ' in step with the files in .\Items, so the order of lines must match the order of the
-            ' files.
+            ' in step with the files in .\Items, so the files are taken in name order, the order
+            ' SaveSettings wrote them in.
             If IO.File.Exists(".\url.txt") Then
                 Dim sReader As New IO.StreamReader(".\url.txt")
-                Dim sFiles() As String = IO.Directory.GetFiles(".\Items")
+                Dim sFiles() As String = IO.Directory.GetFiles(".\Items").OrderBy(Function(s) s).ToArray()
                 Dim t As IO.StreamReader
                 Dim nCounter As Integer = 0
 
