@@ -266,7 +266,7 @@ Partial Public Class frmMain
         ' Item is always shown, even if it was saved as hidden.
         grdMain.Columns.Item("Item").Visible = True
         ' The last displayed column takes the remaining width.
-        grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+        LastDisplayedColumn().AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
 
         srSettings.Close()
 

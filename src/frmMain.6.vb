@@ -337,7 +337,7 @@ Partial Public Class frmMain
         ' After a drag, the column now last among displayed columns gets Fill, so the grid still
         ' reaches its right edge. Hidden columns are not counted.
         Dim lastColumn As DataGridViewColumn
-        lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+        lastColumn = LastDisplayedColumn()
         lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
     End Sub
 
@@ -345,10 +345,18 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Context Menu - Columns Option"
+
+    ''' <summary>
+    ''' The shown column with the highest DisplayIndex, or Nothing. Mono's
+    ''' DataGridViewColumnCollection.GetLastColumn always returns Nothing, so it is worked out here.
+    ''' </summary>
+    Private Function LastDisplayedColumn() As DataGridViewColumn
+        Return grdMain.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).LastOrDefault()
+    End Function
     
     ''' <summary>
     ''' Checked is read as the state after the click, so False means the user just unticked the
-    ''' column. Hiding assumes at least one column stays displayed, since GetLastColumn returns
+    ''' column. Hiding assumes at least one column stays displayed, since LastDisplayedColumn returns
     ''' Nothing when none is.
     ''' </summary>
     Private Sub BidGroupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BidGroupToolStripMenuItem.Click
@@ -356,13 +364,13 @@ Partial Public Class frmMain
         If BidGroupToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("BidGroup").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
             ' The last displayed column must be read before the column is made visible, because
-            ' showing it changes which column GetLastColumn returns.
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            ' showing it changes which column LastDisplayedColumn returns.
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("BidGroup").Visible = True
             ' Rule kept by these handlers: the last displayed column fills the grid. If the
             ' revealed column lands after the current last one, it takes Fill and the old last
@@ -385,11 +393,11 @@ Partial Public Class frmMain
         If ItemNoToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("ItemNo").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("ItemNo").Visible = True
             If grdMain.Columns("ItemNo").DisplayIndex > lastColumn.DisplayIndex Then
                 grdMain.Columns("ItemNo").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -408,11 +416,11 @@ Partial Public Class frmMain
         If CurrentBidToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("CurrentBid").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("CurrentBid").Visible = True
             If grdMain.Columns("CurrentBid").DisplayIndex > lastColumn.DisplayIndex Then
                 grdMain.Columns("CurrentBid").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -431,11 +439,11 @@ Partial Public Class frmMain
         If TimeLeftToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("TimeLeft").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("TimeLeft").Visible = True
             If grdMain.Columns("TimeLeft").DisplayIndex > lastColumn.DisplayIndex Then
                 grdMain.Columns("TimeLeft").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -454,11 +462,11 @@ Partial Public Class frmMain
         If HistoryToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("History").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("History").Visible = True
             If grdMain.Columns("History").DisplayIndex > lastColumn.DisplayIndex Then
                 grdMain.Columns("History").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -477,11 +485,11 @@ Partial Public Class frmMain
         If HighBidderToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("HighBidder").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("HighBidder").Visible = True
             If grdMain.Columns("HighBidder").DisplayIndex > lastColumn.DisplayIndex Then
                 grdMain.Columns("HighBidder").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -500,11 +508,11 @@ Partial Public Class frmMain
         If AutobidAmtToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("AutobidAmt").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("AutobidAmt").Visible = True
             If grdMain.Columns("AutobidAmt").DisplayIndex > lastColumn.DisplayIndex Then
                 grdMain.Columns("AutobidAmt").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -523,11 +531,11 @@ Partial Public Class frmMain
         If AutobidAtToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("AutobidAt").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("AutobidAt").Visible = True
             If grdMain.Columns("AutobidAt").DisplayIndex > lastColumn.DisplayIndex Then
                 grdMain.Columns("AutobidAt").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -546,11 +554,11 @@ Partial Public Class frmMain
         If SellerToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("Seller").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("Seller").Visible = True
             If grdMain.Columns("Seller").DisplayIndex > lastColumn.DisplayIndex Then
                 grdMain.Columns("Seller").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -569,11 +577,11 @@ Partial Public Class frmMain
         If ShippingToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("Shipping").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("Shipping").Visible = True
             If grdMain.Columns("Shipping").DisplayIndex > lastColumn.DisplayIndex Then
                 grdMain.Columns("Shipping").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -592,11 +600,11 @@ Partial Public Class frmMain
         If QtyToolStripMenuItem.Checked = False Then ' hide column
             grdMain.Columns("Qty").Visible = False
             ' get last visible column
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None)
+            lastColumn = LastDisplayedColumn()
             ' set its fill type so that table fill up the grid
             lastColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Else
-            lastColumn = grdMain.Columns.GetLastColumn(DataGridViewElementStates.Displayed, DataGridViewElementStates.None) ' get before setting col to visible as it messes with the collection
+            lastColumn = LastDisplayedColumn() ' get before setting col to visible as it messes with the collection
             grdMain.Columns("Qty").Visible = True
             If grdMain.Columns("Qty").DisplayIndex > lastColumn.DisplayIndex Then
                 grdMain.Columns("Qty").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill

@@ -8,8 +8,10 @@ Imports System.Runtime.ExceptionServices
 ''' (frmMain, frmGenLogin, ...) are new as at a fresh start, in a data folder of its own.
 ''' </summary>
 Public Module Ui
-    ''' <summary>Every message box shown, as "caption: text"; each is answered No or OK.</summary>
+    ''' <summary>Every message box shown, as "caption: text"; each is answered YesNoAnswer or OK.</summary>
     Public Messages As New List(Of String)
+    ''' <summary>The answer a Yes/No message box gets.</summary>
+    Public YesNoAnswer As DialogResult
 
     Public Function NewFolder() As String
         Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "yaBeeTest" & Guid.NewGuid.ToString("N"))
@@ -34,6 +36,7 @@ Public Module Ui
                                 Next
                             End Sub)
         Messages.Clear()
+        YesNoAnswer = DialogResult.No
         Environment.CurrentDirectory = If(sFolder, NewFolder())
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
@@ -47,7 +50,7 @@ Public Module Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
                 Messages.Add(f.Text & ": " & f.GetType.GetField("msgbox_text", flags).GetValue(f))
-                f.DialogResult = If(f.GetType.GetField("msgbox_buttons", flags).GetValue(f) = MessageBoxButtons.YesNo, DialogResult.No, DialogResult.OK)
+                f.DialogResult = If(f.GetType.GetField("msgbox_buttons", flags).GetValue(f) = MessageBoxButtons.YesNo, YesNoAnswer, DialogResult.OK)
             End If
         Next
     End Sub
@@ -105,3 +108,32 @@ Public Module Ui
         Return frm.grdMain.Rows(obj.nActualGridRow)
     End Function
 End Module
+
+''' <summary>
+''' A stand-in eBay server of the tests' own, started now so that the listings of sDataFile
+''' happen while the test watches; the program is pointed at it as the http_proxy setting does.
+''' </summary>
+Public Class StandIn
+    Implements IDisposable
+    Private p As Process
+    Private ReadOnly sOldProxy As String = Environment.GetEnvironmentVariable("http_proxy")
+    Private ReadOnly oOldProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+
+    Public Sub New(ByVal sDataFile As String)
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim nPort As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Dim sDir As String = AppDomain.CurrentDomain.BaseDirectory
+        p = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}""", IO.Path.Combine(sDir, "EbayStandIn.exe"), nPort, IO.Path.Combine(sDir, sDataFile))) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        p.StandardOutput.ReadLine()
+        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & nPort)
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & nPort)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        p.Kill()
+        Environment.SetEnvironmentVariable("http_proxy", sOldProxy)
+        Net.WebRequest.DefaultWebProxy = oOldProxy
+    End Sub
+End Class

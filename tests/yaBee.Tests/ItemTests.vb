@@ -1,0 +1,152 @@
+''' <summary>Items as the stand-in eBay server serves them: J3, J4, J6-J9, J18.</summary>
+Public Class ItemTests
+    Private Function Cells(ByVal frm As yaBee.frmMain, ByVal obj As yaBee.frmMain.MyObjectsClass, ParamArray sColumns() As String) As String
+        Return String.Join("|", sColumns.Select(Function(c) CStr(Ui.RowOf(frm, obj).Cells(c).Value)))
+    End Function
+
+    <Fact>
+    Public Sub J3_AddAnItem()
+        Ui.Run(Sub()
+                   Dim frm = Ui.Start()
+                   Dim obj = Ui.AddItem(frm, "110004")
+                   Assert.Equal("New item added.", frm.tsslMain.Text)
+                   Assert.Equal("Nintendo Game Boy Color Teal|USD 61.00|3|bob_c|retro_games_4u|5.00|1",
+                                Cells(frm, obj, "Item", "CurrentBid", "History", "HighBidder", "Seller", "Shipping", "Qty"))
+                   Assert.Matches("^4h \d\dm \d\ds$", Cells(frm, obj, "TimeLeft"))
+                   Assert.Equal("Freight", Cells(frm, Ui.AddItem(frm, "110005"), "Shipping"))
+
+                   ' An empty box does nothing; an unknown number and a second add are refused.
+                   frm.txtItemNo.Text = " "
+                   frm.tsbAdd.PerformClick()
+                   Assert.Equal(2, frm.c_MyObjs.Count)
+                   Assert.Null(Ui.AddItem(frm, "999999"))
+                   Assert.Equal("Error adding item: Item 999999 is not valid", frm.tsslMain.Text)
+                   Assert.Equal(2, frm.c_MyObjs.Count)
+                   Ui.AddItem(frm, "110004")
+                   Assert.Equal("Error adding item: Item 110004 already added", frm.tsslMain.Text)
+                   Assert.Equal(2, frm.grdMain.RowCount)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J4_LiveRefreshShowsNewBidsEndsAndWins()
+        Using New StandIn("timeline.txt")
+            Ui.Run(Sub()
+                       Dim frm = Ui.Start()
+                       Dim oOutbid = Ui.AddItem(frm, "120001")
+                       Dim oWon = Ui.AddItem(frm, "120002")
+                       Dim sTimeLeft As String = Cells(frm, oOutbid, "TimeLeft")
+                       Assert.Equal("tester", Cells(frm, oOutbid, "HighBidder"))
+
+                       ' Under 15 s left the items refresh every second; rival's bid lands at 4 s.
+                       Assert.True(Ui.WaitFor(Function() Cells(frm, oOutbid, "HighBidder") = "rival"))
+                       Assert.Equal("USD 20.50", Cells(frm, oOutbid, "CurrentBid"))
+                       Assert.Equal(Color.LightGreen, Ui.RowOf(frm, oOutbid).Cells("CurrentBid").Style.BackColor)
+                       Assert.NotEqual(sTimeLeft, Cells(frm, oOutbid, "TimeLeft"))
+                       Assert.True(Ui.WaitFor(Function() Ui.RowOf(frm, oOutbid).Cells("CurrentBid").Style.BackColor = Color.White, 8))
+
+                       Assert.True(Ui.WaitFor(Function() oOutbid.nStatus = 1 And oWon.nStatus = 4))
+                       Assert.Equal(Color.Crimson, Ui.RowOf(frm, oOutbid).DefaultCellStyle.ForeColor)
+                       Assert.True(Ui.RowOf(frm, oOutbid).DefaultCellStyle.Font.Italic)
+                       Assert.Matches("^\d{4}-\d\d-\d\d, \d\d:\d\d:\d\d$", Cells(frm, oOutbid, "TimeLeft"))
+                       Assert.Equal(Color.DarkGreen, Ui.RowOf(frm, oWon).DefaultCellStyle.ForeColor)
+                       Assert.True(Ui.RowOf(frm, oWon).DefaultCellStyle.Font.Bold)
+
+                       Dim sHistory = String.Join(vbLf, yaBee.My.MyProject.Forms.frmHistory.grdHistory.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("ItemNo").Value & " " & r.Cells("Message").Value))
+                       Assert.Contains("120001 Price changed from USD 10.00 to USD 20.50", sHistory)
+                       Assert.Contains("120001 You have been outbid by rival", sHistory)
+                       Assert.Contains("120001 Item ended", sHistory)
+                       Assert.Contains("120002 You have won the bid", sHistory)
+                   End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J6_J7_TreeFiltersAndSorting()
+        Ui.Run(Sub()
+                   Dim frm = Ui.Start()
+                   For Each sItem In {"110004", "110006", "110008", "110009", "110005"}
+                       Ui.AddItem(frm, sItem)
+                   Next
+                   Dim Shown = Function(sNode As String) As String
+                                   frm.tvMain.SelectedNode = frm.tvMain.Nodes.Find(sNode, True)(0)
+                                   Return String.Join(",", frm.grdMain.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("ItemNo").Value))
+                               End Function
+                   Assert.Equal("110004,110005,110006", Shown("Active"))
+                   Assert.Equal("110004,110005", Shown("Bidding"))
+                   Assert.Equal("110006", Shown("Buy It Now"))
+                   Assert.Equal("110008,110009", Shown("Inactive"))
+                   Assert.Equal("110008", Shown("Won"))
+                   Assert.Equal("110009", Shown("Ended"))
+                   Assert.Equal("", Shown("Bid Groups"))
+                   Assert.Equal("110004,110006,110008,110009,110005", Shown("All"))
+
+                   ' The grid's SortCompare rules (Mono's grid sorts by cell text and never raises the
+                   ' event, so it is raised here as .NET's grid does): Time Left by seconds with ended
+                   ' items after running ones, Current Bid by amount, History by number.
+                   Dim Row = Function(sItem As String) frm.c_MyObjs.Cast(Of yaBee.frmMain.MyObjectsClass).First(Function(o) o.sItemNo = sItem).nActualGridRow
+                   Assert.True(Compare(frm, "TimeLeft", Row("110004"), Row("110005")) < 0)
+                   Assert.True(Compare(frm, "TimeLeft", Row("110005"), Row("110008")) < 0)
+                   Assert.True(Compare(frm, "CurrentBid", Row("110005"), Row("110004")) > 0)
+                   Assert.True(Compare(frm, "History", Row("110004"), Row("110005")) > 0)
+
+                   ' A sort moves rows; View > Refresh rebuilds them, each row still showing its own item.
+                   frm.grdMain.Sort(frm.grdMain.Columns("Item"), ComponentModel.ListSortDirection.Descending)
+                   frm.RefreshItemsToolStripMenuItem.PerformClick()
+                   Assert.Equal(5, frm.grdMain.RowCount)
+                   For Each obj As yaBee.frmMain.MyObjectsClass In frm.c_MyObjs
+                       Assert.Equal(obj.sItemNo, Cells(frm, obj, "ItemNo"))
+                   Next
+               End Sub)
+    End Sub
+
+    Private Function Compare(ByVal frm As yaBee.frmMain, ByVal sColumn As String, ByVal nRow1 As Integer, ByVal nRow2 As Integer) As Integer
+        Dim col = frm.grdMain.Columns(sColumn)
+        Dim e As New DataGridViewSortCompareEventArgs(col, frm.grdMain.Rows(nRow1).Cells(sColumn).Value, frm.grdMain.Rows(nRow2).Cells(sColumn).Value, nRow1, nRow2)
+        frm.GetType.GetMethod("grdMain_SortCompare", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.grdMain, e})
+        Assert.True(e.Handled)
+        Return e.SortResult
+    End Function
+
+    <Fact>
+    Public Sub J8_J9_ColumnsAndHistory()
+        Ui.Run(Sub()
+                   Dim frm = Ui.Start()
+                   Dim obj = Ui.AddItem(frm, "110004")
+                   frm.SellerToolStripMenuItem.PerformClick()
+                   Assert.True(frm.grdMain.Columns("Seller").Visible)
+                   frm.TimeLeftToolStripMenuItem.PerformClick()
+                   Assert.False(frm.grdMain.Columns("TimeLeft").Visible)
+                   Dim shown = frm.grdMain.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex)
+                   Assert.Equal(DataGridViewAutoSizeColumnMode.Fill, shown.Last.AutoSizeMode)
+                   frm.TimeLeftToolStripMenuItem.PerformClick()
+                   Assert.True(frm.grdMain.Columns("TimeLeft").Visible)
+                   Assert.Equal("TimeLeft", shown.Last.Name)
+                   Assert.Equal(DataGridViewAutoSizeColumnMode.Fill, shown.Last.AutoSizeMode)
+
+                   yaBee.My.MyProject.Forms.frmHistory.AddHistory(obj, "Price changed")
+                   frm.PlaceBidToolStripMenuItem.PerformClick()
+                   Dim f = yaBee.My.MyProject.Forms.frmHistory
+                   Assert.True(f.Visible)
+                   Assert.Equal("110004", f.grdHistory.Rows(0).Cells("ItemNo").Value)
+                   f.btnClear.PerformClick()
+                   Assert.Equal(0, f.grdHistory.RowCount)
+                   f.btnClose.PerformClick()
+                   Assert.False(f.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J18_CheckForUpdate()
+        Ui.Run(Sub()
+                   Dim frm = Ui.Start()
+                   Ui.Messages.Clear()
+                   frm.CheckForUpdateToolStripMenuItem.PerformClick()
+                   Using New StandIn("timeline.txt")
+                       frm.CheckForUpdateToolStripMenuItem.PerformClick()
+                   End Using
+               End Sub)
+        Assert.Equal({"New Update Available: Version 2.2.0 is available. Would you like to update now?",
+                      "Check for Update: Your software is up-to-date."}, Ui.Messages)
+    End Sub
+End Class
