@@ -257,9 +257,13 @@ Partial Public Class frmMain
         Else
 
             ' Only No cancels here. This branch is reached only when no member of the group has
-            ' auto bid on, so there are no timers to stop.
+            ' auto bid on, so there are no timers to stop; the members still leave the group.
             bAns = MsgBox("Confirm delete?", vbQuestion + vbYesNo, "Delete Group")
             If Not bAns = vbNo Then
+                For nCntr As Integer = 1 To c_MyObjs.Count
+                    tmpMyObjs = c_MyObjs.Item(nCntr)
+                    If tmpMyObjs.sBidGroup = tvMain.SelectedNode.Text Then tmpMyObjs.sBidGroup = ""
+                Next
                 tvMain.SelectedNode.Remove()
                 Dim tmpToolStripMenuItem As ToolStripMenuItem
                 ContextMenuStrip2.Items.Clear() 'clear existing bid group (submenuitem of remove itemmenuitem)

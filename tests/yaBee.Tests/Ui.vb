@@ -41,7 +41,7 @@ Public Module Ui
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        If Not t.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("the program did not finish")
+        If Not t.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("the program did not finish")
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 
@@ -92,6 +92,8 @@ Public Module Ui
                                          End If
                                      End Sub)
         frm.Show()
+        ' The window settles (and checks for updates) before the user goes on.
+        WaitFor(Function() False, 2)
         Return frm
     End Function
 
@@ -137,3 +139,11 @@ Public Class StandIn
         Net.WebRequest.DefaultWebProxy = oOldProxy
     End Sub
 End Class
+
+Public Module Menus
+    ''' <summary>Clicks an item of a context menu as a user does: its strip raises ItemClicked.</summary>
+    Public Sub ClickMenu(ByVal cms As ContextMenuStrip, ByVal sText As String)
+        Dim item = cms.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = sText)
+        cms.GetType.GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(cms, {New ToolStripItemClickedEventArgs(item)})
+    End Sub
+End Module
