@@ -31,19 +31,19 @@ Public Class frmGroupBid
         End If
 
         If Me.Text = "Edit Group" Then
-            ' The members, the row menu item and the node follow the new name and colour.
-            For i = 1 To frmMain.c_MyObjs.Count
-                If frmMain.c_MyObjs(i).sBidGroup = oNode.Text Then frmMain.c_MyObjs(i).sBidGroup = sName
-            Next
-            tsmi = frmMain.ContextMenuStrip2.Items(oNode.Text)
+            ' The row menu item, the node and the members follow the new name and colour; the
+            ' members' rows are redrawn once the node holds the new colour.
+            Dim sOldName As String = oNode.Text
+            tsmi = frmMain.ContextMenuStrip2.Items(sOldName)
             tsmi.Name = sName
             tsmi.Text = sName
             oNode.Name = sName
             oNode.Text = sName
             oNode.BackColor = btnColor.BackColor
             For i = 1 To frmMain.c_MyObjs.Count
-                If frmMain.c_MyObjs(i).sBidGroup = sName And frmMain.c_MyObjs(i).nActualGridRow <> -1 Then
-                    frmMain.UpdateGridRow(frmMain.c_MyObjs(i), frmMain.c_MyObjs(i).nActualGridRow, False)
+                If frmMain.c_MyObjs(i).sBidGroup = sOldName Then
+                    frmMain.c_MyObjs(i).sBidGroup = sName
+                    If frmMain.c_MyObjs(i).nActualGridRow <> -1 Then frmMain.UpdateGridRow(frmMain.c_MyObjs(i), frmMain.c_MyObjs(i).nActualGridRow, False)
                 End If
             Next
         Else
