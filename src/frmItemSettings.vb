@@ -1,11 +1,18 @@
 Public Class frmItemSettings
     Public obj As frmMain.MyObjectsClass
+    ' The size after InitializeComponent has scaled the dialog to the system font.
+    Private szFull As Size
+
+    Public Sub New()
+        InitializeComponent()
+        szFull = Me.Size
+    End Sub
 
     Private Sub frmItemSettings_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
         If Not Me.Visible Then Exit Sub
         ' frmMain shrinks the window for store items and only hides GroupBox2 for them, so it
         ' grows back here when GroupBox2 is shown again.
-        If GroupBox2.Visible Then Me.ClientSize = New Size(449, 287)
+        If GroupBox2.Visible Then Me.Size = szFull
 
         ' The same instance serves every item, so the fields are filled each time it opens.
         With obj.settings

@@ -14,6 +14,8 @@ Partial Public Class frmMain
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.tvMain.ExpandAll()
+        ' Mono 6.8 lays the item box out at its TextBox's preferred width, 0, unless given a minimum.
+        Me.txtItemNo.Control.MinimumSize = Me.txtItemNo.Size
         Call GetSettings()
         Me.Show()
         Me.Refresh()

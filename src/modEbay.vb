@@ -35,7 +35,7 @@ Module modEbay
     Public _sSiteIDCode As String
     Public _sMyEbaySite As String
 
-    Private wbVerifyEbayLogin As New Windows.Forms.WebBrowser
+    Private wbVerifyEbayLogin As Windows.Forms.WebBrowser
     Private gsUri As String
 
     Sub InitializeEbaySDKSettings()
@@ -51,6 +51,9 @@ Module modEbay
             Return False
         End If
 
+        ' Made at the first check, not at start: under Mono, disposing any WebBrowser (closing
+        ' frmBid) leaves one that has not navigated yet unable to navigate.
+        If wbVerifyEbayLogin Is Nothing Then wbVerifyEbayLogin = New Windows.Forms.WebBrowser
         AddHandler wbVerifyEbayLogin.DocumentCompleted, AddressOf VerifyEbayLogin_DocumentCompleted
         Dim dtNow As Date
         dtNow = Date.Now

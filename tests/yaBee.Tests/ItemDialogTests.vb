@@ -33,6 +33,8 @@ Public Class ItemDialogTests
                    Dim sOpened As String = ""
                    Ui.Answer(Of yaBee.frmItemSettings)(Sub(f)
                                                            sOpened = f.numRefresh.Value & " " & f.numFastestRefresh.Value & " " & f.chkOutbidAlarm.Checked & " " & f.GroupBox2.Visible
+                                                           ' OK lies whole below GroupBox2, inside the window.
+                                                           sOpened &= " " & (f.btnOK.Top >= f.GroupBox2.Bottom And f.btnOK.Bottom <= f.ClientSize.Height)
                                                            f.numRefresh.Value = 45
                                                            f.chkPriceChangeAlarm.Checked = False
                                                            f.chkAlarm.Checked = True
@@ -40,7 +42,7 @@ Public Class ItemDialogTests
                                                            f.btnOK.PerformClick()
                                                        End Sub)
                    Menus.ClickMenu(frm.ContextMenuStrip1, "Item Settings")
-                   Assert.Equal("30 15 True True", sOpened)
+                   Assert.Equal("30 15 True True True", sOpened)
                    Assert.Equal(45000, obj.settings.nRefreshInterval)
                    Assert.Equal(45000, obj.tmr.Interval)
                    Assert.False(obj.settings.bSetPriceChangeAlarm)
@@ -82,6 +84,9 @@ Public Class ItemDialogTests
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Dim obj = Ui.AddItem(frm, "110004")
+                   ' Place Bid, opened and closed first, leaves the login check able to run.
+                   Menus.ClickMenu(frm.ContextMenuStrip1, "Place Bid")
+                   yaBee.My.MyProject.Forms.frmBid.btnClose.PerformClick()
                    Ui.Answer(Of yaBee.frmItemSettings)(Sub(f)
                                                            f.chkAutoBid.Checked = True
                                                            f.numAutoBid.Value = Val(obj.sPrevTimeLeft) - 4

@@ -8,6 +8,8 @@ Public Class ItemTests
     Public Sub J3_AddAnItem()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
+                   ' The item box is as wide as the designer made it, so it can be typed into.
+                   Assert.InRange(frm.txtItemNo.Control.Width, frm.txtItemNo.Size.Width, Integer.MaxValue)
                    Dim obj = Ui.AddItem(frm, "110004")
                    Assert.Equal("New item added.", frm.tsslMain.Text)
                    Assert.Equal("Nintendo Game Boy Color Teal|USD 61.00|3|bob_c|retro_games_4u|5.00|1",
