@@ -437,6 +437,47 @@ Partial Public Class frmMain
 
         Console.WriteLine("grdMain_Sorted")
 
+        ' Mono's grid sorts by the cells' text and never raises SortCompare, so the rows are moved
+        ' into grdMain_SortCompare's order here. On .NET they are in that order already.
+        If Not IsNothing(grdMain.SortedColumn) Then
+            Dim rowCurrent As DataGridViewRow = grdMain.CurrentRow
+            Dim nCurrentColumn As Integer
+            Dim nDirection As Integer = IIf(grdMain.SortOrder = SortOrder.Descending, -1, 1)
+            Dim eCompare As DataGridViewSortCompareEventArgs
+            Dim row As DataGridViewRow
+            Dim i As Integer
+            Dim j As Integer
+
+            If Not IsNothing(rowCurrent) Then
+                nCurrentColumn = grdMain.CurrentCell.ColumnIndex
+            End If
+
+            For i = 1 To grdMain.RowCount - 1
+                j = i
+                Do While j > 0
+                    eCompare = New DataGridViewSortCompareEventArgs(grdMain.SortedColumn, grdMain.Rows(j - 1).Cells(grdMain.SortedColumn.Index).Value, _
+                                                                    grdMain.Rows(i).Cells(grdMain.SortedColumn.Index).Value, j - 1, i)
+                    grdMain_SortCompare(grdMain, eCompare)
+                    If Not eCompare.Handled Then
+                        Exit For
+                    End If
+                    If eCompare.SortResult * nDirection <= 0 Then
+                        Exit Do
+                    End If
+                    j -= 1
+                Loop
+                If j < i Then
+                    row = grdMain.Rows(i)
+                    grdMain.Rows.RemoveAt(i)
+                    grdMain.Rows.Insert(j, row)
+                End If
+            Next i
+
+            If Not IsNothing(rowCurrent) Then
+                grdMain.CurrentCell = rowCurrent.Cells(nCurrentColumn)
+            End If
+        End If
+
         'reassign new rowindexs to c_Myobjs.nActualGridView
         ReorderRows()
 

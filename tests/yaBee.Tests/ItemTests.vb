@@ -83,14 +83,20 @@ Public Class ItemTests
                    Assert.Equal("", Shown("Bid Groups"))
                    Assert.Equal("110004,110006,110008,110009,110005", Shown("All"))
 
-                   ' The grid's SortCompare rules (Mono's grid sorts by cell text and never raises the
-                   ' event, so it is raised here as .NET's grid does): Time Left by seconds with ended
-                   ' items after running ones, Current Bid by amount, History by number.
-                   Dim Row = Function(sItem As String) frm.c_MyObjs.Cast(Of yaBee.frmMain.MyObjectsClass).First(Function(o) o.sItemNo = sItem).nActualGridRow
-                   Assert.True(Compare(frm, "TimeLeft", Row("110004"), Row("110005")) < 0)
-                   Assert.True(Compare(frm, "TimeLeft", Row("110005"), Row("110008")) < 0)
-                   Assert.True(Compare(frm, "CurrentBid", Row("110005"), Row("110004")) > 0)
-                   Assert.True(Compare(frm, "History", Row("110004"), Row("110005")) > 0)
+                   ' Sorting as a header click does follows grdMain_SortCompare's rules: Time Left by
+                   ' seconds with ended items after running ones, Current Bid by amount. The current row
+                   ' stays on its item.
+                   frm.grdMain.CurrentCell = frm.grdMain.Rows(1).Cells("Item")
+                   Dim Sorted = Function(sColumn As String, direction As ComponentModel.ListSortDirection) As String
+                                    frm.grdMain.Sort(frm.grdMain.Columns(sColumn), direction)
+                                    Assert.Equal("110006", frm.grdMain.CurrentRow.Cells("ItemNo").Value)
+                                    Return String.Join(",", frm.grdMain.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("ItemNo").Value))
+                                End Function
+                   Assert.Equal("110004,110005,110006,110008,110009", Sorted("TimeLeft", ComponentModel.ListSortDirection.Ascending))
+                   Assert.Equal("110009,110006,110008,110004,110005", Sorted("CurrentBid", ComponentModel.ListSortDirection.Ascending))
+                   Assert.Equal("110005,110004,110008,110006,110009", Sorted("CurrentBid", ComponentModel.ListSortDirection.Descending))
+                   Assert.Equal("110005,110004,110006", Shown("Active"))
+                   Assert.Equal("110005,110004,110008,110006,110009", Shown("All"))
 
                    ' A sort moves rows; View > Refresh rebuilds them, each row still showing its own item.
                    frm.grdMain.Sort(frm.grdMain.Columns("Item"), ComponentModel.ListSortDirection.Descending)
@@ -101,14 +107,6 @@ Public Class ItemTests
                    Next
                End Sub)
     End Sub
-
-    Private Function Compare(ByVal frm As yaBee.frmMain, ByVal sColumn As String, ByVal nRow1 As Integer, ByVal nRow2 As Integer) As Integer
-        Dim col = frm.grdMain.Columns(sColumn)
-        Dim e As New DataGridViewSortCompareEventArgs(col, frm.grdMain.Rows(nRow1).Cells(sColumn).Value, frm.grdMain.Rows(nRow2).Cells(sColumn).Value, nRow1, nRow2)
-        frm.GetType.GetMethod("grdMain_SortCompare", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.grdMain, e})
-        Assert.True(e.Handled)
-        Return e.SortResult
-    End Function
 
     <Fact>
     Public Sub J8_J9_ColumnsAndHistory()
