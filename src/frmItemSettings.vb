@@ -14,7 +14,7 @@ Public Class frmItemSettings
         ' grows back here when GroupBox2 is shown again.
         If GroupBox2.Visible Then Me.Size = szFull
 
-        ' The same instance serves every item, so the fields are filled each time it opens.
+        ' The fields are filled from the item's settings each time the dialog opens.
         With obj.settings
             numRefresh.Value = Math.Max(1, .nRefreshInterval \ 1000)
             chkFastestRefresh.Checked = .bFastestRefreshAfterNSecs
