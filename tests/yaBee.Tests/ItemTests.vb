@@ -40,7 +40,7 @@ Public Class ItemTests
                        Dim sTimeLeft As String = Cells(frm, oOutbid, "TimeLeft")
                        Assert.Equal("tester", Cells(frm, oOutbid, "HighBidder"))
 
-                       ' Under 15 s left the items refresh every second; rival's bid lands at 4 s.
+                       ' Under 15 s left the items refresh every second; rival's bid lands at 8 s.
                        Assert.True(Ui.WaitFor(Function() Cells(frm, oOutbid, "HighBidder") = "rival"))
                        Assert.Equal("USD 20.50", Cells(frm, oOutbid, "CurrentBid"))
                        Assert.Equal(Color.LightGreen, Ui.RowOf(frm, oOutbid).Cells("CurrentBid").Style.BackColor)
