@@ -10,7 +10,7 @@ Public Class frmBid
         lblCurrentPrice.Text = obj.sCurrencyCode & " " & GetCurrentPrice(obj).ToString("0.00")
         dMinimumToBid = GetMinimumToBid(obj)
         lblMinimumBid.Text = obj.sCurrencyCode & " " & dMinimumToBid.ToString("0.00")
-        txtMaxBid.Text = dMinimumToBid.ToString("0.00")
+        txtMaxBid.Text = dMinimumToBid.ToString("0.00", Globalization.CultureInfo.InvariantCulture)
 
         ' A quantity is asked only where more than one is left.
         xmlItem.LoadXml(obj.sXMLItemDetails)
@@ -47,7 +47,7 @@ Public Class frmBid
 
     Private Sub PlaceBid(ByVal dMaxBid As Decimal, ByVal nQty As Integer)
         frmMain.tsslMain.Text = "Placing bid on item #" & obj.sItemNo & "..."
-        wbBid.Navigate("http://offer.ebay.com/ws/eBayISAPI.dll?MakeBid&maxbid=" & dMaxBid.ToString & "&item=" & obj.sItemNo & "&quant=" & nQty.ToString)
+        wbBid.Navigate("http://offer.ebay.com/ws/eBayISAPI.dll?MakeBid&maxbid=" & dMaxBid.ToString(Globalization.CultureInfo.InvariantCulture) & "&item=" & obj.sItemNo & "&quant=" & nQty.ToString)
     End Sub
 
     Private Sub wbBid_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles wbBid.DocumentCompleted

@@ -25,7 +25,7 @@ Public Class frmItemSettings
             numAlarm.Value = .nSetAlarmAfterNSecs
             chkAutoBid.Checked = .bAutoBidAtNSecs
             numAutoBid.Value = .nAutoBidAtNSecs
-            txtMaxPrice.Text = .dAutoBidMaxPrice.ToString("0.00")
+            txtMaxPrice.Text = .dAutoBidMaxPrice.ToString("0.00", Globalization.CultureInfo.InvariantCulture)
             numQty.Value = Math.Max(1, .nAutoBidQty)
         End With
     End Sub

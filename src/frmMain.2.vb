@@ -163,9 +163,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub NetworkAddressChangedCallback(ByVal sender As Object, ByVal e As System.Net.NetworkInformation.NetworkAvailabilityEventArgs)
-        ' This event arrives off the UI thread. The cross-thread check is turned off just for the
-        ' label update and turned back on at the end.
-        Control.CheckForIllegalCrossThreadCalls = False
+        ' This event arrives off the UI thread, so it is handed on to the UI thread for the label.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New System.Net.NetworkInformation.NetworkAvailabilityChangedEventHandler(AddressOf NetworkAddressChangedCallback), sender, e)
+            Exit Sub
+        End If
 
         _bNetworkAvailable = e.IsAvailable
 
@@ -180,8 +182,6 @@ Partial Public Class frmMain
                 .Text = "Not Connected"
             End With
         End If
-
-        Control.CheckForIllegalCrossThreadCalls = True
     End Sub
 
     Public Sub DownloadStringCompleted(ByVal sender As Object, ByVal e As DownloadStringCompletedEventArgs)
@@ -192,6 +192,13 @@ Partial Public Class frmMain
 
         If Not nObjIndex = -1 Then
             Me.o_MyObj = c_MyObjs(nObjIndex)
+
+            ' A failed refresh leaves the item as it was, and the next tick asks again.
+            If Not IsNothing(e.Error) And Me.o_MyObj.bObjAdded Then
+                Me.tsslMain.Text = "Unable to update item " & Me.o_MyObj.sItemNo & ": " & e.Error.Message
+                Me.o_MyObj.bDocumentCompleted = True
+                Exit Sub
+            End If
 
             Me.o_MyObj.sXMLItemDetails = e.Result
 

@@ -77,9 +77,8 @@ Partial Public Class frmMain
         ' have already been updated by this point.
         If SubNodeList.Count = 0 Then Return False
         Dim dConvertedCurrentPrice As Decimal
-        ' With Option Strict Off this is an implicit conversion of the text using the current
-        ' culture.
-        dConvertedCurrentPrice = SubNodeList.Item(0).InnerText
+        ' The API writes amounts with a dot, whatever the user's culture.
+        dConvertedCurrentPrice = Decimal.Parse(SubNodeList.Item(0).InnerText, Globalization.CultureInfo.InvariantCulture)
         Dim sConvertedCurrencyID As Object
         ' This takes the text between `currencyID="` and the next quote. For
         ' `<ConvertedCurrentPrice currencyID="USD">12.5</ConvertedCurrentPrice>` it gives "USD",
@@ -87,13 +86,14 @@ Partial Public Class frmMain
         sConvertedCurrencyID = GetValue(SubNodeList.Item(0).OuterXml, "currencyID=" & Chr(34), Chr(34))
 
         SubNodeList = xml1.GetElementsByTagName("CurrentPrice")
-        obj.dCurrentPrice = CDec(SubNodeList.Item(0).InnerText)
+        obj.dCurrentPrice = Decimal.Parse(SubNodeList.Item(0).InnerText, Globalization.CultureInfo.InvariantCulture)
         obj.sCurrencyCode = GetValue(SubNodeList.Item(0).OuterXml, "currencyID=" & Chr(34), Chr(34))
 
         grd.Rows(nRow).Cells("CurrentBid").Style.Alignment = DataGridViewContentAlignment.MiddleRight
         grd.Rows(nRow).Cells("CurrentBid").Value = sConvertedCurrencyID + dConvertedCurrentPrice.ToString(" 0.00")
-        ' Tag keeps only the formatted amount, without the currency code.
-        grd.Rows(nRow).Cells("CurrentBid").Tag = dConvertedCurrentPrice.ToString("0.00")
+        ' Tag keeps only the formatted amount, without the currency code, with the dot that the
+        ' sort's Val reads.
+        grd.Rows(nRow).Cells("CurrentBid").Tag = dConvertedCurrentPrice.ToString("0.00", Globalization.CultureInfo.InvariantCulture)
 
         ' The comparison uses the displayed text, so a change in the currency code also counts as
         ' a price change.
@@ -374,12 +374,12 @@ Partial Public Class frmMain
         SubNodeList = xml1.GetElementsByTagName("ConvertedCurrentPrice")
         If SubNodeList.Count = 0 Then Return False
         Dim dConvertedCurrentPrice As Decimal
-        dConvertedCurrentPrice = SubNodeList.Item(0).InnerText
+        dConvertedCurrentPrice = Decimal.Parse(SubNodeList.Item(0).InnerText, Globalization.CultureInfo.InvariantCulture)
         Dim sConvertedCurrencyID As Object
         sConvertedCurrencyID = GetValue(SubNodeList.Item(0).OuterXml, "currencyID=" & Chr(34), Chr(34))
 
         SubNodeList = xml1.GetElementsByTagName("CurrentPrice")
-        obj.dCurrentPrice = CDec(SubNodeList.Item(0).InnerText)
+        obj.dCurrentPrice = Decimal.Parse(SubNodeList.Item(0).InnerText, Globalization.CultureInfo.InvariantCulture)
         obj.sCurrencyCode = GetValue(SubNodeList.Item(0).OuterXml, "currencyID=" & Chr(34), Chr(34))
 
         Dim sCurrentListText As String
@@ -536,7 +536,8 @@ Partial Public Class frmMain
                 'sEbayLogin.Length dues not work here. could be diff thread
                 If Not _sEbayLogin = "Trial" Then _
                     VerifyEbayLogin(GetValue(tmrVerifyLogin.Tag, "&1=", "&"), Val(GetValue(tmrVerifyLogin.Tag, "&2=", "")))
-            ElseIf nTime = 0 Then
+            ElseIf nTime = 0 Or Val(obj.sPrevTimeLeft) <= obj.settings.nAutoBidAtNSecs Then
+                ' A refresh can lower the time left past the count's 0; the bid is then due too.
                 If obj.settings.bAutoBidAtNSecs = True Then
                     ' The timer is stopped and the flag cleared before the bid is placed. This way
                     ' a later tick, or a refresh checking bAutoBidAtNSecs, cannot start a second
@@ -560,7 +561,7 @@ Partial Public Class frmMain
                 Me.grdMain.Rows(obj.nActualGridRow).Cells("AutobidAt").Value = ConvertToHourMinSec(sender.tag)
             End If
         Catch Excp As Exception
-
+            tsslMain.Text = "Internal Error: tmrAutoBidAtNSecs_Tick: " & Excp.Message
         End Try
     End Sub
 

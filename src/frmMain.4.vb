@@ -190,6 +190,9 @@ Partial Public Class frmMain
 
                         o_MyObj = c_MyObjs(nRealObjectIndex)
                         o_MyObj.tmr.Dispose()
+                        o_MyObj.settings.tmrAutoBidAtNSecs.Dispose()
+                        o_MyObj.settings.tmrFasteshRefresh.Dispose()
+                        o_MyObj.settings.tmrSetAlarmAfterNSecs.Dispose()
                         o_MyObj.wc.Dispose()
                         o_MyObj = Nothing
                         c_MyObjs.Remove(nRealObjectIndex)
@@ -211,6 +214,9 @@ Partial Public Class frmMain
 
                     o_MyObj = c_MyObjs(nRealObjectIndex)
                     o_MyObj.tmr.Dispose()
+                    o_MyObj.settings.tmrAutoBidAtNSecs.Dispose()
+                    o_MyObj.settings.tmrFasteshRefresh.Dispose()
+                    o_MyObj.settings.tmrSetAlarmAfterNSecs.Dispose()
                     o_MyObj.wc.Dispose()
                     o_MyObj = Nothing
                     c_MyObjs.Remove(nRealObjectIndex)

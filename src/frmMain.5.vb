@@ -310,8 +310,8 @@ Partial Public Class frmMain
             frmGenLogin.btnExit.Text = "&Close"
             frmGenLogin.ShowDialog(Me)
 
-            ' Items are downloaded again only when the site code changed during login. An
-            ' exception from any item ends the loop, so the items after it are not restarted.
+            ' Items are downloaded again only when the site code changed during login. A client
+            ' still busy with a download finishes it; its next refresh uses the new address.
             If sSiteIDBefore <> _sSiteIDCode Then
                 For i = 1 To c_MyObjs.Count
                     Me.o_MyObj = CType(c_MyObjs.Item(i), MyObjectsClass)
@@ -320,7 +320,7 @@ Partial Public Class frmMain
                             "IncludeSelector=Details,ShippingCosts&ItemID=" & o_MyObj.sItemNo
 
                     o_MyObj.uri2 = New Uri(sUri2)
-                    o_MyObj.wc.DownloadStringAsync(o_MyObj.uri2)
+                    If Not o_MyObj.wc.IsBusy Then o_MyObj.wc.DownloadStringAsync(o_MyObj.uri2)
                     o_MyObj.bDocumentCompleted = False
                 Next i
             End If
@@ -460,7 +460,7 @@ Partial Public Class frmMain
         ' is refreshed so the item leaves it.
         If e.ClickedItem.Text = obj.sBidGroup Then
             obj.sBidGroup = ""
-            If tvMain.SelectedNode.Parent.Text = "Bid Groups" Then
+            If Not IsNothing(tvMain.SelectedNode.Parent) AndAlso tvMain.SelectedNode.Parent.Text = "Bid Groups" Then
                 RefreshItemsToolStripMenuItem_Click(Nothing, Nothing)
             End If
         Else
@@ -550,8 +550,8 @@ Partial Public Class frmMain
 
     Private Sub tvMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tvMain.MouseDown
         ' Right-clicking selects the node under the pointer, so menu actions apply to it. Clicking
-        ' blank space leaves no node selected.
-        tvMain.SelectedNode = tvMain.GetNodeAt(e.X, e.Y)
+        ' blank space keeps the selected node.
+        If Not IsNothing(tvMain.GetNodeAt(e.X, e.Y)) Then tvMain.SelectedNode = tvMain.GetNodeAt(e.X, e.Y)
     End Sub
 
 End Class

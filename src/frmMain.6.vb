@@ -278,6 +278,9 @@ Partial Public Class frmMain
         End If
 
 
+        ' Mono leaves no node selected once the selected one is removed; Bid Groups takes it.
+        If IsNothing(tvMain.SelectedNode) Then tvMain.SelectedNode = tvMain.Nodes(0).Nodes(2)
+
         ' With no groups left, the entry that opens the bid group submenu is removed from the row
         ' menu by key.
         If ContextMenuStrip2.Items.Count = 0 Then

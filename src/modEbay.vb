@@ -37,6 +37,7 @@ Module modEbay
 
     Private wbVerifyEbayLogin As Windows.Forms.WebBrowser
     Private gsUri As String
+    Private bReSigningIn As Boolean
 
     Sub InitializeEbaySDKSettings()
     End Sub
@@ -52,9 +53,12 @@ Module modEbay
         End If
 
         ' Made at the first check, not at start: under Mono, disposing any WebBrowser (closing
-        ' frmBid) leaves one that has not navigated yet unable to navigate.
-        If wbVerifyEbayLogin Is Nothing Then wbVerifyEbayLogin = New Windows.Forms.WebBrowser
-        AddHandler wbVerifyEbayLogin.DocumentCompleted, AddressOf VerifyEbayLogin_DocumentCompleted
+        ' frmBid) leaves one that has not navigated yet unable to navigate. Its handler is added
+        ' once, with it.
+        If wbVerifyEbayLogin Is Nothing Then
+            wbVerifyEbayLogin = New Windows.Forms.WebBrowser
+            AddHandler wbVerifyEbayLogin.DocumentCompleted, AddressOf VerifyEbayLogin_DocumentCompleted
+        End If
         Dim dtNow As Date
         dtNow = Date.Now
         gsUri = "http://offer.ebay.com/ws/eBayISAPI.dll?MakeBid&maxbid=" & dMaxBid.ToString & "&item=" & sItemID
@@ -82,15 +86,17 @@ Module modEbay
                 End If
                 If _sEbayLogin <> sTmp Then
                     frmMain.tsslMain.Text = "Login info was changed. Re-signing in..."
+                    ' The sign-in page is filled in and sent above when it has loaded; the page
+                    ' after it asks for the bid page again.
+                    bReSigningIn = True
                     wbVerifyEbayLogin.Navigate("https://signin.ebay.com/ws/eBayISAPI.dll?SignIn")
-                    While wbVerifyEbayLogin.ReadyState <> Windows.Forms.WebBrowserReadyState.Complete
-                        Application.DoEvents()
-                    End While
-                    dtNow = Date.Now
-                    wbVerifyEbayLogin.Navigate(gsUri & "&time=" & dtNow.ToLongTimeString)
                 Else
                     frmMain.tsslMain.Text = "Login verified. Ready to perform auto-bidding"
                 End If
+            ElseIf bReSigningIn Then
+                bReSigningIn = False
+                dtNow = Date.Now
+                wbVerifyEbayLogin.Navigate(gsUri & "&time=" & dtNow.ToLongTimeString)
             Else
                 frmMain.tsslMain.Text = "Login verified. Ready to perform auto-bidding"
             End If
@@ -103,6 +109,7 @@ Module modEbay
         Dim nDay, nHr, nMin, nSec As Integer
         Dim nTot As Long = 0
         Dim nYr, nMon As Integer
+        Dim bTime As Boolean
 
         For Each c In timeleft
             Select Case c
@@ -114,11 +121,13 @@ Module modEbay
                     nDay = Val(sTmp)
                     sTmp = ""
                 Case "T"
+                    bTime = True
                 Case "H"
                     nHr = Val(sTmp)
                     sTmp = ""
                 Case "M"
-                    nMin = Val(sTmp)
+                    ' Before the T an M counts months, after it minutes.
+                    If bTime Then nMin = Val(sTmp) Else nMon = Val(sTmp)
                     sTmp = ""
                 Case "S"
                     nSec = Val(sTmp)
@@ -143,6 +152,7 @@ Module modEbay
         Dim nDay, nHr, nMin, nSec As Integer
         Dim nTot As Integer
         Dim nYr, nMon As Integer
+        Dim bTime As Boolean
         nTot = 0
         For Each c In timeleft
             Select Case c
@@ -154,11 +164,13 @@ Module modEbay
                     nDay = Val(sTmp)
                     sTmp = ""
                 Case "T"
+                    bTime = True
                 Case "H"
                     nHr = Val(sTmp)
                     sTmp = ""
                 Case "M"
-                    nMin = Val(sTmp)
+                    ' Before the T an M counts months, after it minutes.
+                    If bTime Then nMin = Val(sTmp) Else nMon = Val(sTmp)
                     sTmp = ""
                 Case "S"
                     nSec = Val(sTmp)
@@ -238,6 +250,7 @@ Module modEbay
                 obj = frmMain.c_MyObjs(i)
                 If obj.sItemNo = sItemNo Then Exit For
             Next
+            If IsNothing(obj) OrElse obj.sItemNo <> sItemNo Then Exit Sub
             xmlNodes = xmlDoc.GetElementsByTagName("ListingStatus")
             If xmlNodes.Item(0).InnerText = "Active" Then
                 Dim timeleft As Long
@@ -252,7 +265,7 @@ Module modEbay
                 End If
             End If
         Catch ex As Exception
-            Console.WriteLine(ex.Message)
+            frmMain.tsslMain.Text = "Internal Error: UpdateAutoBidTimeCallBack: " & ex.Message
         End Try
     End Sub
     Function GetMinimumToBid(ByVal obj As frmMain.MyObjectsClass) As Decimal

@@ -36,6 +36,10 @@ Public Class GroupTests
                    frm.grdMain.CurrentCell = Ui.RowOf(frm, oCamera).Cells("Item")
                    Menus.ClickMenu(frm.ContextMenuStrip2, "Consoles")
                    Assert.Equal("Consoles", oCamera.sBidGroup)
+                   ' Its group clicked again, with the top node All selected, takes it out.
+                   Menus.ClickMenu(frm.ContextMenuStrip2, "Consoles")
+                   Assert.Equal("", oCamera.sBidGroup)
+                   Menus.ClickMenu(frm.ContextMenuStrip2, "Consoles")
                    frm.tvMain.SelectedNode = oNode
                    Assert.Equal(1, frm.grdMain.RowCount)
                    Assert.Equal("110004", frm.grdMain.Rows(0).Cells("ItemNo").Value)
@@ -54,6 +58,8 @@ Public Class GroupTests
                    Assert.Equal(0, frm.tvMain.Nodes(0).Nodes(2).Nodes.Count)
                    Assert.Equal("", oCamera.sBidGroup)
                    Assert.False(frm.ContextMenuStrip1.Items.ContainsKey("BidGrpsToolStripMenuItem"))
+                   frm.Close()
+                   Assert.True(IO.File.Exists("settings.txt"))
                End Sub)
     End Sub
 
@@ -69,6 +75,8 @@ Public Class GroupTests
                    frm.c_MyObjs(2).sBidGroup = "Desks"
                    frm.SellerToolStripMenuItem.PerformClick()
                    frm.tvMain.SelectedNode = frm.tvMain.Nodes.Find("Bidding", True)(0)
+                   ' A click on the tree's blank space keeps the node selected.
+                   frm.tvMain.GetType.GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.tvMain, {New MouseEventArgs(MouseButtons.Left, 1, 5, frm.tvMain.ClientSize.Height - 2, 0)})
                    frm.Close()
                End Sub, sFolder)
         Ui.Run(Sub()

@@ -4,9 +4,16 @@ Public Class ItemDialogTests
     Public Sub J5_RemoveAsksYesOrNo()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
-                   Ui.AddItem(frm, "110004")
+                   Dim obj = Ui.AddItem(frm, "110004")
                    Ui.AddItem(frm, "110006")
                    frm.grdMain.CurrentCell = frm.grdMain.Rows(0).Cells("Item")
+                   Ui.Answer(Of yaBee.frmItemSettings)(Sub(f)
+                                                           f.chkAutoBid.Checked = True
+                                                           f.numAutoBid.Value = 60
+                                                           f.txtMaxPrice.Text = "100"
+                                                           f.btnOK.PerformClick()
+                                                       End Sub)
+                   Menus.ClickMenu(frm.ContextMenuStrip1, "Item Settings")
                    Dim sAsked As String = ""
                    Ui.Answer(Of yaBee.frmDelRow)(Sub(f)
                                                      sAsked = f.lblMessage.Text
@@ -22,6 +29,8 @@ Public Class ItemDialogTests
                    Assert.Equal("110006", frm.c_MyObjs(1).sItemNo)
                    Assert.Equal("110006", frm.grdMain.Rows(0).Cells("ItemNo").Value)
                    Assert.Equal(1, frm.grdMain.RowCount)
+                   ' The removed item's autobid countdown stops with it.
+                   Assert.False(obj.settings.tmrAutoBidAtNSecs.Enabled)
                End Sub)
     End Sub
 
@@ -39,6 +48,7 @@ Public Class ItemDialogTests
                                                            f.chkPriceChangeAlarm.Checked = False
                                                            f.chkAlarm.Checked = True
                                                            f.numAlarm.Value = 120
+                                                           f.txtMaxPrice.Text = "150.50"
                                                            f.btnOK.PerformClick()
                                                        End Sub)
                    Menus.ClickMenu(frm.ContextMenuStrip1, "Item Settings")
@@ -48,6 +58,11 @@ Public Class ItemDialogTests
                    Assert.False(obj.settings.bSetPriceChangeAlarm)
                    Assert.True(obj.settings.bSetAlarmAfterNSecs)
                    Assert.Equal(120, obj.settings.nSetAlarmAfterNSecs)
+                   ' Opened again under a comma culture and closed with OK, the maximum price stays.
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                   Ui.Answer(Of yaBee.frmItemSettings)(Sub(f) f.btnOK.PerformClick())
+                   Menus.ClickMenu(frm.ContextMenuStrip1, "Item Settings")
+                   Assert.Equal(150.5D, obj.settings.dAutoBidMaxPrice)
 
                    ' A store item shows the first group only, in the small window.
                    Dim oStore = Ui.AddItem(frm, "110007")
@@ -105,6 +120,26 @@ Public Class ItemDialogTests
                    Ui.WaitFor(Function() False, 2)
                    Dim sent = yaBee.My.MyProject.Forms.frmHistory.grdHistory.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("Message").Value).StartsWith("Autobid sent"))
                    Assert.Equal({"Autobid sent: USD 150.00"}, sent.Select(Function(r) CStr(r.Cells("Message").Value)))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J12_AutobidFiresWhenARefreshBringsTheTimeLeftPastItsLead()
+        Ui.Run(Sub()
+                   Dim frm = Ui.Start("Trial")
+                   Dim obj = Ui.AddItem(frm, "110004")
+                   Ui.Answer(Of yaBee.frmItemSettings)(Sub(f)
+                                                           f.numRefresh.Value = 1
+                                                           f.chkAutoBid.Checked = True
+                                                           f.numAutoBid.Value = Val(obj.sPrevTimeLeft) - 6
+                                                           f.txtMaxPrice.Text = "100"
+                                                           f.btnOK.PerformClick()
+                                                       End Sub)
+                   Menus.ClickMenu(frm.ContextMenuStrip1, "Item Settings")
+                   ' The UI thread is busy for 8 s, as in a slow update check; the refresh after it
+                   ' brings the time left below the autobid's lead before the count reaches 0.
+                   Threading.Thread.Sleep(8000)
+                   Assert.True(Ui.WaitFor(Function() Not obj.settings.bAutoBidAtNSecs, 10))
                End Sub)
     End Sub
 

@@ -27,6 +27,12 @@ Public Class ItemTests
                    Ui.AddItem(frm, "110004")
                    Assert.Equal("Error adding item: Item 110004 already added", frm.tsslMain.Text)
                    Assert.Equal(2, frm.grdMain.RowCount)
+
+                   ' Prices come with a dot whatever the user's locale.
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                   obj = Ui.AddItem(frm, "110006")
+                   Assert.Equal(24.99, obj.dCurrentPrice)
+                   Assert.Equal("USD 24,99", Cells(frm, obj, "CurrentBid"))
                End Sub)
     End Sub
 
