@@ -14,13 +14,7 @@ Public Class DialogTests
                    Assert.Equal(3, frm.c_MyObjs.Count)
 
                    ' An autobid set on a trial login starts no login verification.
-                   Ui.Answer(Of yaBee.frmItemSettings)(Sub(f)
-                                                           f.chkAutoBid.Checked = True
-                                                           f.numAutoBid.Value = 60
-                                                           f.txtMaxPrice.Text = "500"
-                                                           f.btnOK.PerformClick()
-                                                       End Sub)
-                   Menus.ClickMenu(frm.ContextMenuStrip1, "Item Settings")
+                   Ui.SetAutobid(frm, 60, "500")
                    Assert.True(frm.c_MyObjs(1).settings.bAutoBidAtNSecs)
                    Assert.Null(frm.tmrVerifyLogin.Tag)
                    Assert.False(frm.tmrVerifyLogin.Enabled)

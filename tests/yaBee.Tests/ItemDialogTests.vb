@@ -7,13 +7,7 @@ Public Class ItemDialogTests
                    Dim obj = Ui.AddItem(frm, "110004")
                    Ui.AddItem(frm, "110006")
                    frm.grdMain.CurrentCell = frm.grdMain.Rows(0).Cells("Item")
-                   Ui.Answer(Of yaBee.frmItemSettings)(Sub(f)
-                                                           f.chkAutoBid.Checked = True
-                                                           f.numAutoBid.Value = 60
-                                                           f.txtMaxPrice.Text = "100"
-                                                           f.btnOK.PerformClick()
-                                                       End Sub)
-                   Menus.ClickMenu(frm.ContextMenuStrip1, "Item Settings")
+                   Ui.SetAutobid(frm, 60, "100")
                    Dim sAsked As String = ""
                    Ui.Answer(Of yaBee.frmDelRow)(Sub(f)
                                                      sAsked = f.lblMessage.Text
@@ -102,13 +96,7 @@ Public Class ItemDialogTests
                    ' Place Bid, opened and closed first, leaves the login check able to run.
                    Menus.ClickMenu(frm.ContextMenuStrip1, "Place Bid")
                    yaBee.My.MyProject.Forms.frmBid.btnClose.PerformClick()
-                   Ui.Answer(Of yaBee.frmItemSettings)(Sub(f)
-                                                           f.chkAutoBid.Checked = True
-                                                           f.numAutoBid.Value = Val(obj.sPrevTimeLeft) - 4
-                                                           f.txtMaxPrice.Text = "150"
-                                                           f.btnOK.PerformClick()
-                                                       End Sub)
-                   Menus.ClickMenu(frm.ContextMenuStrip1, "Item Settings")
+                   Ui.SetAutobid(frm, Val(obj.sPrevTimeLeft) - 4, "150")
                    Assert.True(obj.settings.bAutoBidAtNSecs)
                    Assert.Equal("&1=110004&2=150", frm.tmrVerifyLogin.Tag)
                    Assert.Equal(Color.LightGreen, Ui.RowOf(frm, obj).HeaderCell.Style.BackColor)

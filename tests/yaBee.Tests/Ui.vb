@@ -105,6 +105,17 @@ Public Module Ui
         Return frm.c_MyObjs.Cast(Of yaBee.frmMain.MyObjectsClass).FirstOrDefault(Function(o) o.sItemNo = sItemNo AndAlso o.bObjAdded)
     End Function
 
+    ''' <summary>Sets an autobid on the current row's item through the row menu's Item Settings, as the user does.</summary>
+    Public Sub SetAutobid(ByVal frm As yaBee.frmMain, ByVal nSecs As Integer, ByVal sMaxPrice As String)
+        Answer(Of yaBee.frmItemSettings)(Sub(f)
+                                             f.chkAutoBid.Checked = True
+                                             f.numAutoBid.Value = nSecs
+                                             f.txtMaxPrice.Text = sMaxPrice
+                                             f.btnOK.PerformClick()
+                                         End Sub)
+        Menus.ClickMenu(frm.ContextMenuStrip1, "Item Settings")
+    End Sub
+
     ''' <summary>The item's grid row.</summary>
     Public Function RowOf(ByVal frm As yaBee.frmMain, ByVal obj As yaBee.frmMain.MyObjectsClass) As DataGridViewRow
         Return frm.grdMain.Rows(obj.nActualGridRow)
