@@ -45,22 +45,22 @@ Partial Public Class frmMain
         Select Case SubNodeList.Item(0).InnerText
             Case "StoresFixedPrice", "FixedPriceItem"
                 ColorSelected = Color.DarkMagenta
-                obj.nStatus = 3
+                obj.nStatus = BUY_IT_NOW
             Case Else
                 SubNodeList = xml1.GetElementsByTagName("ListingStatus")
                 Select Case SubNodeList.Item(0).InnerText
                     Case "Active"
                         ColorSelected = Color.SteelBlue
-                        obj.nStatus = 2
+                        obj.nStatus = BIDDING
                 End Select
         End Select
 
         grd.Rows(nRow).DefaultCellStyle.ForeColor = ColorSelected
         grd.Rows(nRow).DefaultCellStyle.SelectionForeColor = ColorSelected
-        ' nStatus 4 can only come from an earlier call, because the win check below runs later.
+        ' WON can only come from an earlier call, because the win check below runs later.
         ' For an auction that is no longer Active, the Select above leaves nStatus untouched, so a
         ' won item keeps the bold italic font on the next refresh.
-        If obj.nStatus = 4 Then
+        If obj.nStatus = WON Then
             grd.Rows(nRow).DefaultCellStyle.Font = New Font(grdMain.Font, FontStyle.Bold Or FontStyle.Italic)
         End If
 
@@ -147,8 +147,8 @@ Partial Public Class frmMain
             ' YYYY-MM-DDThh:mm:ss.000Z is shown as "YYYY-MM-DD, hh:mm:ss".
             grd.Rows(nRow).Cells("TimeLeft").Value = GetValue(SubNodeList.Item(0).InnerText, "", "T") & ", " & GetValue(SubNodeList.Item(0).InnerText, "T", ".000Z")
             grd.Rows(nRow).Cells("TimeLeft").Tag = "999" + grd.Rows(nRow).Cells("TimeLeft").Value
-            ' An ended listing overrides the 2 or 3 set above.
-            obj.nStatus = 1
+            ' An ended listing overrides the BIDDING or BUY_IT_NOW set above.
+            obj.nStatus = ENDED
             If bHighlight Then frmHistory.AddHistory(obj, "Item ended")
             ' The item timer is turned off only when EndTime has text.
             If SubNodeList.Item(0).InnerText <> "" Then obj.tmr.Enabled = False
@@ -185,11 +185,11 @@ Partial Public Class frmMain
         ' UserID occurrences are read by position: index 0 is shown as Seller and index 1 as
         ' HighBidder. Fewer than two means there is no high bidder to show.
         If SubNodeList.Count < 2 Then
-            If obj.nStatus = 3 Then
+            If obj.nStatus = BUY_IT_NOW Then
                 'Store
                 grd.Rows(nRow).Cells("HighBidder").Value = "<na>"
             Else
-                If obj.nStatus = 1 Then _
+                If obj.nStatus = ENDED Then _
                        grd.Rows(nRow).Cells("HighBidder").Style.ForeColor = System.Drawing.Color.Crimson
 
 
@@ -218,10 +218,10 @@ Partial Public Class frmMain
                 End If
             End If
 
-            ' A win needs both the logged-in user as high bidder and nStatus 1, which the ended
-            ' branch above sets in this same call. Setting 4 afterwards marks the row as won.
+            ' A win needs both the logged-in user as high bidder and ENDED, which the ended
+            ' branch above sets in this same call. Setting WON afterwards marks the row as won.
             If SubNodeList.Item(1).InnerText = _sEbayLogin Then
-                If obj.nStatus = 1 Then
+                If obj.nStatus = ENDED Then
                     grd.Rows(nRow).DefaultCellStyle.ForeColor = Color.DarkGreen
                     grd.Rows(nRow).DefaultCellStyle.SelectionForeColor = System.Drawing.Color.DarkGreen
                     If bHighlight Then
@@ -233,7 +233,7 @@ Partial Public Class frmMain
                             Call RefreshItemsToolStripMenuItem_Click(Nothing, Nothing)
                         End If
                     End If
-                    obj.nStatus = 4
+                    obj.nStatus = WON
                 End If
                 grd.Rows(nRow).DefaultCellStyle.Font = New Font(grd.Font, FontStyle.Bold)
                 grd.Rows(nRow).Cells("HighBidder").Style.ForeColor = Color.DarkGreen
@@ -254,9 +254,9 @@ Partial Public Class frmMain
         Else
             'No bid reminders, or not saved in setting conf file as On
             grd.Rows(nRow).Cells("AutobidAt").Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-            ' nStatus 2 is an active auction, where an autobid could still be set. Store, ended
+            ' BIDDING is an active auction, where an autobid could still be set. Store, ended
             ' and won rows show "<na>".
-            If obj.nStatus = 2 Then
+            If obj.nStatus = BIDDING Then
                 'Item was loaded after item was listed.
                 grd.Rows(nRow).Cells("AutobidAt").Value = "<not set>"
             Else
@@ -271,7 +271,7 @@ Partial Public Class frmMain
         Else
             'No bid reminders, or not saved in setting conf file as On
             grd.Rows(nRow).Cells("AutobidAmt").Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-            If obj.nStatus = 2 Then
+            If obj.nStatus = BIDDING Then
                 'Item was loaded after item was listed.
                 grd.Rows(nRow).Cells("AutobidAmt").Value = "<not set>"
             Else
@@ -357,12 +357,12 @@ Partial Public Class frmMain
         SubNodeList = xml1.GetElementsByTagName("ListingType")
         Select Case SubNodeList.Item(0).InnerText
             Case "StoresFixedPrice", "FixedPriceItem"
-                obj.nStatus = 3
+                obj.nStatus = BUY_IT_NOW
             Case Else
                 SubNodeList = xml1.GetElementsByTagName("ListingStatus")
                 Select Case SubNodeList.Item(0).InnerText
                     Case "Active"
-                        obj.nStatus = 2
+                        obj.nStatus = BIDDING
                 End Select
         End Select
 
@@ -407,7 +407,7 @@ Partial Public Class frmMain
             obj.tmr.Enabled = True
         Else
             SubNodeList = xml1.GetElementsByTagName("EndTime")
-            obj.nStatus = 1
+            obj.nStatus = ENDED
             If bHistory Then frmHistory.AddHistory(obj, "Item ended")
             If SubNodeList.Item(0).InnerText <> "" Then obj.tmr.Enabled = False
             obj.settings.tmrAutoBidAtNSecs.Stop()
@@ -446,7 +446,7 @@ Partial Public Class frmMain
             End If
 
             If SubNodeList.Item(1).InnerText = _sEbayLogin Then
-                If obj.nStatus = 1 Then
+                If obj.nStatus = ENDED Then
                     If bHistory Then
                         frmHistory.AddHistory(obj, "You have won the bid")
                         My.Computer.Audio.Play(Application.StartupPath & "\sounds\won.wav", AudioPlayMode.Background)
@@ -454,7 +454,7 @@ Partial Public Class frmMain
                             MsgBox("All auto bids in group [" & obj.sBidGroup & "] are now disabled", MsgBoxStyle.Information, "Item #" & obj.sItemNo & " won!")
                         End If
                     End If
-                    obj.nStatus = 4
+                    obj.nStatus = WON
                 End If
             End If
         End If

@@ -318,9 +318,9 @@ Partial Public Class frmMain
         Dim tmpObject As Object
         For nCntr As Integer = 1 To c_MyObjs.Count
             tmpMyObj = c_MyObjs.Item(nCntr)
-            ' Only items with status 2 or 3 count down between refreshes. Other status values keep
-            ' their last time left unchanged.
-            If tmpMyObj.nStatus = 2 Or tmpMyObj.nStatus = 3 Then
+            ' Only BIDDING and BUY_IT_NOW items count down between refreshes. Other status values
+            ' keep their last time left unchanged.
+            If tmpMyObj.nStatus = BIDDING Or tmpMyObj.nStatus = BUY_IT_NOW Then
                 ' Val returns 0 for an empty or non-numeric string, so items without a countdown
                 ' are skipped. A countdown that has reached 0 is also skipped and never goes
                 ' negative. Example: "125" becomes "124" on this tick.

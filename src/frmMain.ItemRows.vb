@@ -301,7 +301,7 @@ Partial Public Class frmMain
 
             Select Case tvMain.SelectedNode.Text
 
-                'Status 1 To 4
+                'Status ENDED To WON
 
                 Case "All"
                     For i = 1 To c_MyObjs.Count
@@ -317,7 +317,7 @@ Partial Public Class frmMain
                         ' match a row. The second loop below skips the reset because this loop
                         ' already did it.
                         c_MyObjs(j).nActualGridRow = -1
-                        If c_MyObjs(j).nStatus = 2 Then
+                        If c_MyObjs(j).nStatus = BIDDING Then
                             c_MyObjs(j).nActualGridRow = nObjectCounter
                             AddObject(c_MyObjs(j), True)
                             nObjectCounter += 1
@@ -325,10 +325,10 @@ Partial Public Class frmMain
 
                     Next j
 
-                    ' Active lists status 2 items first, then status 3. nObjectCounter keeps the
+                    ' Active lists BIDDING items first, then BUY_IT_NOW. nObjectCounter keeps the
                     ' row indices contiguous across both loops.
                     For j = 1 To c_MyObjs.Count
-                        If c_MyObjs(j).nStatus = 3 Then
+                        If c_MyObjs(j).nStatus = BUY_IT_NOW Then
                             c_MyObjs(j).nActualGridRow = nObjectCounter
                             AddObject(c_MyObjs(j), True)
                             nObjectCounter += 1
@@ -339,7 +339,7 @@ Partial Public Class frmMain
 
                     For j = 1 To c_MyObjs.Count
                         c_MyObjs(j).nActualGridRow = -1
-                        If c_MyObjs(j).nStatus = 2 Then
+                        If c_MyObjs(j).nStatus = BIDDING Then
                             c_MyObjs(j).nActualGridRow = nObjectCounter
                             AddObject(c_MyObjs(j), True)
                             nObjectCounter += 1
@@ -350,7 +350,7 @@ Partial Public Class frmMain
 
                     For k = 1 To c_MyObjs.Count
                         c_MyObjs(k).nActualGridRow = -1
-                        If c_MyObjs(k).nStatus = 3 Then
+                        If c_MyObjs(k).nStatus = BUY_IT_NOW Then
                             c_MyObjs(k).nActualGridRow = nObjectCounter
                             AddObject(c_MyObjs(k), True)
                             nObjectCounter += 1
@@ -361,16 +361,16 @@ Partial Public Class frmMain
 
                     For l = 1 To c_MyObjs.Count
                         c_MyObjs(l).nActualGridRow = -1
-                        If c_MyObjs(l).nStatus = 4 Then
+                        If c_MyObjs(l).nStatus = WON Then
                             c_MyObjs(l).nActualGridRow = nObjectCounter
                             AddObject(c_MyObjs(l), True)
                             nObjectCounter += 1
                         End If
                     Next l
 
-                    ' Inactive lists status 4 items first, then status 1.
+                    ' Inactive lists WON items first, then ENDED.
                     For l = 1 To c_MyObjs.Count
-                        If c_MyObjs(l).nStatus = 1 Then
+                        If c_MyObjs(l).nStatus = ENDED Then
                             c_MyObjs(l).nActualGridRow = nObjectCounter
                             AddObject(c_MyObjs(l), True)
                             nObjectCounter += 1
@@ -381,7 +381,7 @@ Partial Public Class frmMain
 
                     For m = 1 To c_MyObjs.Count
                         c_MyObjs(m).nActualGridRow = -1
-                        If c_MyObjs(m).nStatus = 4 Then
+                        If c_MyObjs(m).nStatus = WON Then
                             c_MyObjs(m).nActualGridRow = nObjectCounter
                             AddObject(c_MyObjs(m), True)
                             nObjectCounter += 1
@@ -392,7 +392,7 @@ Partial Public Class frmMain
 
                     For n = 1 To c_MyObjs.Count
                         c_MyObjs(n).nActualGridRow = -1
-                        If c_MyObjs(n).nStatus = 1 Then
+                        If c_MyObjs(n).nStatus = ENDED Then
                             c_MyObjs(n).nActualGridRow = nObjectCounter
                             AddObject(c_MyObjs(n), True)
                             nObjectCounter += 1

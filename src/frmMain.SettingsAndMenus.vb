@@ -512,14 +512,14 @@ Partial Public Class frmMain
                 frmItemSettings.Close()
                 ContextMenuStrip1.Close()
                 frmItemSettings.obj = obj
-                ' Status 3 shows only the first group box, in a smaller window. Status 1 or 4
+                ' BUY_IT_NOW shows only the first group box, in a smaller window. ENDED or WON
                 ' disables both boxes.
-                If frmItemSettings.obj.nStatus = 3 Then
+                If frmItemSettings.obj.nStatus = BUY_IT_NOW Then
                     frmItemSettings.GroupBox1.Enabled = True
                     frmItemSettings.GroupBox2.Visible = False
                     frmItemSettings.GroupBox2.Visible = False
                     frmItemSettings.Size = New Size(455, 217)
-                ElseIf frmItemSettings.obj.nStatus = 1 Or frmItemSettings.obj.nStatus = 4 Then
+                ElseIf frmItemSettings.obj.nStatus = ENDED Or frmItemSettings.obj.nStatus = WON Then
                     frmItemSettings.GroupBox1.Enabled = False
                     frmItemSettings.GroupBox2.Enabled = False
                 Else

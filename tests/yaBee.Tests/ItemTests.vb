@@ -53,7 +53,7 @@ Public Class ItemTests
                        Assert.NotEqual(sTimeLeft, Cells(frm, oOutbid, "TimeLeft"))
                        Assert.True(Ui.WaitFor(Function() Ui.RowOf(frm, oOutbid).Cells("CurrentBid").Style.BackColor = Color.White, 8))
 
-                       Assert.True(Ui.WaitFor(Function() oOutbid.nStatus = 1 And oWon.nStatus = 4))
+                       Assert.True(Ui.WaitFor(Function() oOutbid.nStatus = ENDED And oWon.nStatus = WON))
                        Assert.Equal(Color.Crimson, Ui.RowOf(frm, oOutbid).DefaultCellStyle.ForeColor)
                        Assert.True(Ui.RowOf(frm, oOutbid).DefaultCellStyle.Font.Italic)
                        Assert.Matches("^\d{4}-\d\d-\d\d, \d\d:\d\d:\d\d$", Cells(frm, oOutbid, "TimeLeft"))
