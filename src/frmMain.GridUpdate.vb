@@ -101,7 +101,7 @@ Partial Public Class frmMain
             If bHighlight Then
                 frmHistory.AddHistory(obj, "Price changed from " + obj.sPrevBid + " to " + grd.Rows(nRow).Cells("CurrentBid").Value)
                 grd.Rows(nRow).Cells("CurrentBid").Style.BackColor = Color.LightGreen
-                SetCellForHighlight(obj, grd.Rows(nRow).Cells("CurrentBid").ColumnIndex, 4)
+                SetCellForHighlight(obj, grd.Rows(nRow).Cells("CurrentBid").ColumnIndex, HIGHLIGHT_TIME)
                 If obj.settings.bSetPriceChangeAlarm Then
                     bSetPriceChangeAlarm = True
                 End If
@@ -132,7 +132,7 @@ Partial Public Class frmMain
             If obj.sPrevTimeLeft <> grd.Rows(nRow).Cells("TimeLeft").Value Then
                 If bHighlight Then grd.Rows(nRow).Cells("TimeLeft").Style.BackColor = Color.LightPink
                 obj.sPrevTimeLeft = grd.Rows(nRow).Cells("TimeLeft").Tag
-                If bHighlight Then SetCellForHighlight(obj, grd.Rows(nRow).Cells("TimeLeft").ColumnIndex, 4)
+                If bHighlight Then SetCellForHighlight(obj, grd.Rows(nRow).Cells("TimeLeft").ColumnIndex, HIGHLIGHT_TIME)
             End If
             obj.tmr.Enabled = True
         Else
@@ -172,7 +172,7 @@ Partial Public Class frmMain
                 If bHighlight Then grd.Rows(nRow).Cells("History").Style.BackColor = Color.LightGreen
                 obj.sPrevBidHistory = grd.Rows(nRow).Cells("History").Value
                 If bHighlight Then
-                    SetCellForHighlight(obj, grd.Rows(nRow).Cells("History").ColumnIndex, 4)
+                    SetCellForHighlight(obj, grd.Rows(nRow).Cells("History").ColumnIndex, HIGHLIGHT_TIME)
                     My.Computer.Audio.Play(Application.StartupPath & "\sounds\pricechange.wav", AudioPlayMode.Background)
                 End If
             End If
@@ -214,7 +214,7 @@ Partial Public Class frmMain
                 End If
                 obj.sPrevHighBidder = grd.Rows(nRow).Cells("HighBidder").Value
                 If bHighlight Then
-                    SetCellForHighlight(obj, grd.Rows(nRow).Cells("HighBidder").ColumnIndex, 4)
+                    SetCellForHighlight(obj, grd.Rows(nRow).Cells("HighBidder").ColumnIndex, HIGHLIGHT_TIME)
                 End If
             End If
 

@@ -119,7 +119,7 @@ Partial Public Class frmMain
 
         Dim uString As String
 
-        uString = "http://open.api.ebay.com/shopping?callname=GetSingleItem&siteid=" & modEbay._sSiteIDCode & "&appid=YOUR_APP_ID&responseencoding=XML&version=541&IncludeSelector=Details,ShippingCosts&ItemID=" & o_MyObj.sItemNo
+        uString = "http://open.api.ebay.com/shopping?callname=GetSingleItem&siteid=" & modEbay._sSiteIDCode & "&appid=YOUR_APP_ID&responseencoding=XML&version=" & EBAY_API_VER & "&IncludeSelector=Details,ShippingCosts&ItemID=" & o_MyObj.sItemNo
 
         o_MyObj.uri2 = New System.Uri(uString)
 

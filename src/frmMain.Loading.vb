@@ -88,7 +88,7 @@ Partial Public Class frmMain
                     ' anything that sets the item number.
                     sURI2 = "http://open.api.ebay.com/shopping?callname=GetSingleItem&siteid=" &
                             _sSiteIDCode & "&appid=YOUR_APP_ID&" &
-                            "responseencoding=XML&version=541&" &
+                            "responseencoding=XML&version=" & EBAY_API_VER & "&" &
                             "IncludeSelector=Details,ShippingCosts&ItemID=" & Me.o_MyObj.sItemNo
 
                     Me.o_MyObj.uri2 = New Uri(sURI2)

@@ -316,7 +316,7 @@ Partial Public Class frmMain
                 For i = 1 To c_MyObjs.Count
                     Me.o_MyObj = CType(c_MyObjs.Item(i), MyObjectsClass)
                     sUri2 = "http://open.api.ebay.com/shopping?callname=GetSingleItem&siteid=" & _sSiteIDCode & _
-                            "&appid=YOUR-EBAY-APP-ID&responseencoding=XML&version=541&" & _
+                            "&appid=YOUR-EBAY-APP-ID&responseencoding=XML&version=" & EBAY_API_VER & "&" & _
                             "IncludeSelector=Details,ShippingCosts&ItemID=" & o_MyObj.sItemNo
 
                     o_MyObj.uri2 = New Uri(sUri2)

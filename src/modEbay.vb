@@ -279,7 +279,7 @@ Module modEbay
        "&siteid=" & _sSiteIDCode & _
        "&appid=YOUR_EBAY_APP_ID" & _
        "&responseencoding=XML" & _
-       "&version=541" & _
+       "&version=" & EBAY_API_VER & _
        "&IncludeSelector=Details" & _
        "&ItemID=" & obj.sItemNo
         Dim gePreq As New System.Net.WebClient
@@ -311,7 +311,7 @@ Module modEbay
        "&siteid=" & _sSiteIDCode & _
        "&appid=YOUR_EBAY_APP_ID" & _
        "&responseencoding=XML" & _
-       "&version=541" & _
+       "&version=" & EBAY_API_VER & _
        "&IncludeSelector=Details" & _
        "&ItemID=" & obj.sItemNo
         Dim gePreq As New System.Net.WebClient

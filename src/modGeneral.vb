@@ -48,7 +48,7 @@ Public _sExpiryDates(20) As String
             End If
             Return nRes
         End If
-        Return 1
+        Return MsgBoxResult.Ok
     End Function
     Function SetUpProxy() As Boolean
         System.Net.WebRequest.DefaultWebProxy = System.Net.WebProxy.GetDefaultProxy()
