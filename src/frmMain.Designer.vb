@@ -28,7 +28,7 @@ Partial Class frmMain
         Me.ReloginToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SettingsToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.EditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ColumnsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.cmsColumns = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.BidGroupToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -42,7 +42,7 @@ Partial Class frmMain
         Me.AutobidAtToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.QtyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.TimeLeftToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.PlaceBidToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ViewHistoryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.RefreshItemsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.HelpToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
@@ -110,7 +110,7 @@ Partial Class frmMain
         'ContextMenuStrip3
         '
         Me.ContextMenuStrip3.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddToolStripMenuItem})
-        Me.ContextMenuStrip3.Name = "ContextMenuStrip1"
+        Me.ContextMenuStrip3.Name = "ContextMenuStrip3"
         Me.ContextMenuStrip3.Size = New System.Drawing.Size(133, 26)
         '
         'AddToolStripMenuItem
@@ -122,7 +122,7 @@ Partial Class frmMain
         '
         'ContextMenuStrip2
         '
-        Me.ContextMenuStrip2.Name = "ContextMenuStrip1"
+        Me.ContextMenuStrip2.Name = "ContextMenuStrip2"
         Me.ContextMenuStrip2.Size = New System.Drawing.Size(61, 4)
         '
         'btnAdd
@@ -136,7 +136,7 @@ Partial Class frmMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.EditToolStripMenuItem, Me.HelpToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.ViewToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(847, 24)
@@ -168,12 +168,12 @@ Partial Class frmMain
         Me.ExitToolStripMenuItem.Size = New System.Drawing.Size(119, 22)
         Me.ExitToolStripMenuItem.Text = "E&xit"
         '
-        'EditToolStripMenuItem
+        'ViewToolStripMenuItem
         '
-        Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ColumnsToolStripMenuItem, Me.PlaceBidToolStripMenuItem, Me.RefreshItemsToolStripMenuItem})
-        Me.EditToolStripMenuItem.Name = "EditToolStripMenuItem"
-        Me.EditToolStripMenuItem.Size = New System.Drawing.Size(44, 20)
-        Me.EditToolStripMenuItem.Text = "&View"
+        Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ColumnsToolStripMenuItem, Me.ViewHistoryToolStripMenuItem, Me.RefreshItemsToolStripMenuItem})
+        Me.ViewToolStripMenuItem.Name = "ViewToolStripMenuItem"
+        Me.ViewToolStripMenuItem.Size = New System.Drawing.Size(44, 20)
+        Me.ViewToolStripMenuItem.Text = "&View"
         '
         'ColumnsToolStripMenuItem
         '
@@ -185,7 +185,7 @@ Partial Class frmMain
         'cmsColumns
         '
         Me.cmsColumns.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BidGroupToolStripMenuItem, Me.ItemNoToolStripMenuItem, Me.SellerToolStripMenuItem, Me.ShippingToolStripMenuItem, Me.HistoryToolStripMenuItem, Me.HighBidderToolStripMenuItem, Me.CurrentBidToolStripMenuItem, Me.AutobidAmtToolStripMenuItem, Me.AutobidAtToolStripMenuItem, Me.QtyToolStripMenuItem, Me.TimeLeftToolStripMenuItem})
-        Me.cmsColumns.Name = "ContextMenuStrip1"
+        Me.cmsColumns.Name = "cmsColumns"
         Me.cmsColumns.OwnerItem = Me.ColumnsToolStripMenuItem
         Me.cmsColumns.Size = New System.Drawing.Size(165, 246)
         '
@@ -270,11 +270,11 @@ Partial Class frmMain
         Me.TimeLeftToolStripMenuItem.Size = New System.Drawing.Size(164, 22)
         Me.TimeLeftToolStripMenuItem.Text = "Time Left"
         '
-        'PlaceBidToolStripMenuItem
+        'ViewHistoryToolStripMenuItem
         '
-        Me.PlaceBidToolStripMenuItem.Name = "PlaceBidToolStripMenuItem"
-        Me.PlaceBidToolStripMenuItem.Size = New System.Drawing.Size(155, 22)
-        Me.PlaceBidToolStripMenuItem.Text = "&History"
+        Me.ViewHistoryToolStripMenuItem.Name = "ViewHistoryToolStripMenuItem"
+        Me.ViewHistoryToolStripMenuItem.Size = New System.Drawing.Size(155, 22)
+        Me.ViewHistoryToolStripMenuItem.Text = "&History"
         '
         'RefreshItemsToolStripMenuItem
         '
@@ -725,7 +725,7 @@ Partial Class frmMain
         'ContextMenuStrip4
         '
         Me.ContextMenuStrip4.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditGroupToolStripMenuItem, Me.DeleteGroupToolStripMenuItem})
-        Me.ContextMenuStrip4.Name = "ContextMenuStrip1"
+        Me.ContextMenuStrip4.Name = "ContextMenuStrip4"
         Me.ContextMenuStrip4.Size = New System.Drawing.Size(144, 48)
         '
         'EditGroupToolStripMenuItem

@@ -19,8 +19,8 @@ Partial Class frmMain
     Friend WithEvents wbMain As System.Windows.Forms.WebBrowser
     Friend WithEvents tvMain As System.Windows.Forms.TreeView
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
-    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PlaceBidToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewHistoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsbBack As System.Windows.Forms.ToolStripButton
     Friend WithEvents tsbForward As System.Windows.Forms.ToolStripButton

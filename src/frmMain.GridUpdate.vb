@@ -155,7 +155,7 @@ Partial Public Class frmMain
             ' An ended listing can no longer be bid on, so the autobid, fast refresh and alarm
             ' timers are stopped and the autobid flag is cleared.
             obj.settings.tmrAutoBidAtNSecs.Stop()
-            obj.settings.tmrFasteshRefresh.Stop()
+            obj.settings.tmrFastestRefresh.Stop()
             obj.settings.tmrSetAlarmAfterNSecs.Stop()
             obj.settings.bAutoBidAtNSecs = False
         End If
@@ -412,7 +412,7 @@ Partial Public Class frmMain
             If SubNodeList.Item(0).InnerText <> "" Then obj.tmr.Enabled = False
             obj.settings.tmrAutoBidAtNSecs.Stop()
             obj.settings.bAutoBidAtNSecs = False
-            obj.settings.tmrFasteshRefresh.Stop()
+            obj.settings.tmrFastestRefresh.Stop()
             obj.settings.tmrSetAlarmAfterNSecs.Stop()
         End If
 

@@ -188,7 +188,7 @@ Partial Public Class frmMain
         Public nAutoBidAtNSecs As Integer
         Public dAutoBidMaxPrice As Decimal
         Public nAutoBidQty As Integer
-        Public tmrFasteshRefresh As Windows.Forms.Timer
+        Public tmrFastestRefresh As Windows.Forms.Timer
         Public tmrSetAlarmAfterNSecs As Windows.Forms.Timer
         Public tmrAutoBidAtNSecs As Windows.Forms.Timer
     End Class

@@ -43,7 +43,7 @@ Partial Public Class frmMain
                 ' the UpdateEbayItemValues handler, so a tick's sender can be any of them.
                 If o_MyObj.tmr.Equals(obj) Or _
                     o_MyObj.settings.tmrAutoBidAtNSecs.Equals(obj) Or _
-                    o_MyObj.settings.tmrFasteshRefresh.Equals(obj) Or _
+                    o_MyObj.settings.tmrFastestRefresh.Equals(obj) Or _
                     o_MyObj.settings.tmrSetAlarmAfterNSecs.Equals(obj) Then
                     Return i
                 End If
@@ -149,9 +149,9 @@ Partial Public Class frmMain
         AddHandler o_MyObj.settings.tmrAutoBidAtNSecs.Tick, AddressOf tmrAutoBidAtNSecs_Tick
         o_MyObj.settings.tmrAutoBidAtNSecs.Enabled = False
 
-        o_MyObj.settings.tmrFasteshRefresh = New Timer
-        AddHandler o_MyObj.settings.tmrFasteshRefresh.Tick, AddressOf UpdateEbayItemValues
-        o_MyObj.settings.tmrFasteshRefresh.Enabled = False
+        o_MyObj.settings.tmrFastestRefresh = New Timer
+        AddHandler o_MyObj.settings.tmrFastestRefresh.Tick, AddressOf UpdateEbayItemValues
+        o_MyObj.settings.tmrFastestRefresh.Enabled = False
 
         o_MyObj.settings.tmrSetAlarmAfterNSecs = New Timer
         AddHandler o_MyObj.settings.tmrSetAlarmAfterNSecs.Tick, AddressOf UpdateEbayItemValues
@@ -191,7 +191,7 @@ Partial Public Class frmMain
                         o_MyObj = c_MyObjs(nRealObjectIndex)
                         o_MyObj.tmr.Dispose()
                         o_MyObj.settings.tmrAutoBidAtNSecs.Dispose()
-                        o_MyObj.settings.tmrFasteshRefresh.Dispose()
+                        o_MyObj.settings.tmrFastestRefresh.Dispose()
                         o_MyObj.settings.tmrSetAlarmAfterNSecs.Dispose()
                         o_MyObj.wc.Dispose()
                         o_MyObj = Nothing
@@ -215,7 +215,7 @@ Partial Public Class frmMain
                     o_MyObj = c_MyObjs(nRealObjectIndex)
                     o_MyObj.tmr.Dispose()
                     o_MyObj.settings.tmrAutoBidAtNSecs.Dispose()
-                    o_MyObj.settings.tmrFasteshRefresh.Dispose()
+                    o_MyObj.settings.tmrFastestRefresh.Dispose()
                     o_MyObj.settings.tmrSetAlarmAfterNSecs.Dispose()
                     o_MyObj.wc.Dispose()
                     o_MyObj = Nothing

@@ -36,7 +36,7 @@ Partial Public Class frmMain
 
             ' Network monitoring stuff
             AddHandler System.Net.NetworkInformation.NetworkChange.NetworkAvailabilityChanged,
-                AddressOf NetworkAddressChangedCallback
+                AddressOf NetworkAvailabilityChangedCallback
 
             With Me.tsslConnection
                 .BackColor = Color.LightGreen
@@ -162,10 +162,10 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub NetworkAddressChangedCallback(ByVal sender As Object, ByVal e As System.Net.NetworkInformation.NetworkAvailabilityEventArgs)
+    Private Sub NetworkAvailabilityChangedCallback(ByVal sender As Object, ByVal e As System.Net.NetworkInformation.NetworkAvailabilityEventArgs)
         ' This event arrives off the UI thread, so it is handed on to the UI thread for the label.
         If Me.InvokeRequired Then
-            Me.BeginInvoke(New System.Net.NetworkInformation.NetworkAvailabilityChangedEventHandler(AddressOf NetworkAddressChangedCallback), sender, e)
+            Me.BeginInvoke(New System.Net.NetworkInformation.NetworkAvailabilityChangedEventHandler(AddressOf NetworkAvailabilityChangedCallback), sender, e)
             Exit Sub
         End If
 

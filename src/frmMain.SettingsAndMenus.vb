@@ -36,11 +36,11 @@ Partial Public Class frmMain
         AddHandler obj.settings.tmrAutoBidAtNSecs.Tick, AddressOf tmrAutoBidAtNSecs_Tick
         obj.settings.tmrAutoBidAtNSecs.Enabled = False
 
-        obj.settings.tmrFasteshRefresh = New Timer
+        obj.settings.tmrFastestRefresh = New Timer
         ' Both this timer and the alarm timer below call UpdateEbayItemValues, so their ticks
         ' refresh the item the same way as the regular timer.
-        AddHandler obj.settings.tmrFasteshRefresh.Tick, AddressOf UpdateEbayItemValues
-        obj.settings.tmrFasteshRefresh.Enabled = False
+        AddHandler obj.settings.tmrFastestRefresh.Tick, AddressOf UpdateEbayItemValues
+        obj.settings.tmrFastestRefresh.Enabled = False
 
         obj.settings.tmrSetAlarmAfterNSecs = New Timer
         AddHandler obj.settings.tmrSetAlarmAfterNSecs.Tick, AddressOf UpdateEbayItemValues
@@ -288,7 +288,7 @@ Partial Public Class frmMain
         frmHelp.ShowDialog(Me)
     End Sub
 
-    Private Sub PlaceBidToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlaceBidToolStripMenuItem.Click
+    Private Sub ViewHistoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewHistoryToolStripMenuItem.Click
         frmHistory.Show(Me)
     End Sub
     Private Sub RegisterationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -131,7 +131,7 @@ Public Class ItemTests
                    Assert.Equal(DataGridViewAutoSizeColumnMode.Fill, shown.Last.AutoSizeMode)
 
                    yaBee.My.MyProject.Forms.frmHistory.AddHistory(obj, "Price changed")
-                   frm.PlaceBidToolStripMenuItem.PerformClick()
+                   frm.ViewHistoryToolStripMenuItem.PerformClick()
                    Dim f = yaBee.My.MyProject.Forms.frmHistory
                    Assert.True(f.Visible)
                    Assert.Equal("110004", f.grdHistory.Rows(0).Cells("ItemNo").Value)
