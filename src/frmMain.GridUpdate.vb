@@ -65,7 +65,7 @@ Partial Public Class frmMain
         End If
 
         SubNodeList = xml1.GetElementsByTagName("ViewItemURLForNaturalSearch")
-        obj.uri1 = New Uri(SubNodeList.Item(0).InnerText)
+        obj.uriItemPage = New Uri(SubNodeList.Item(0).InnerText)
 
         SubNodeList = xml1.GetElementsByTagName("PictureURL")
         If Not IsNothing(SubNodeList.Item(0).InnerText) Then obj.sGalleryPath = SubNodeList.Item(0).InnerText
@@ -367,7 +367,7 @@ Partial Public Class frmMain
         End Select
 
         SubNodeList = xml1.GetElementsByTagName("ViewItemURLForNaturalSearch")
-        obj.uri1 = New Uri(SubNodeList.Item(0).InnerText)
+        obj.uriItemPage = New Uri(SubNodeList.Item(0).InnerText)
         bSetPriceChangeAlarm = False
 
         'CurrentBid

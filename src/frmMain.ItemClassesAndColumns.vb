@@ -9,8 +9,8 @@ Partial Public Class frmMain
         Public tmr As Windows.Forms.Timer
         Public wc As System.Net.WebClient
         Public sXMLItemDetails As String
-        Public uri1 As Uri
-        Public uri2 As Uri
+        Public uriItemPage As Uri
+        Public uriItemDetails As Uri
         Public sGalleryPath As String
         Public settings As MyObjectsSettings
 

@@ -117,15 +117,15 @@ Partial Public Class frmMain
 
         o_MyObj.sItemNo = ItemNo
 
-        Dim uString As String
+        Dim sItemDetailsUri As String
 
-        uString = "http://open.api.ebay.com/shopping?callname=GetSingleItem&siteid=" & modEbay._sSiteIDCode & "&appid=YOUR_APP_ID&responseencoding=XML&version=" & EBAY_API_VER & "&IncludeSelector=Details,ShippingCosts&ItemID=" & o_MyObj.sItemNo
+        sItemDetailsUri = "http://open.api.ebay.com/shopping?callname=GetSingleItem&siteid=" & modEbay._sSiteIDCode & "&appid=YOUR_APP_ID&responseencoding=XML&version=" & EBAY_API_VER & "&IncludeSelector=Details,ShippingCosts&ItemID=" & o_MyObj.sItemNo
 
-        o_MyObj.uri2 = New System.Uri(uString)
+        o_MyObj.uriItemDetails = New System.Uri(sItemDetailsUri)
 
         ' The completion event is raised on the UI thread, so it cannot run until this handler
         ' returns, after the object has been added to c_MyObjs below.
-        o_MyObj.wc.DownloadStringAsync(o_MyObj.uri2)
+        o_MyObj.wc.DownloadStringAsync(o_MyObj.uriItemDetails)
 
         o_MyObj.tmr = New System.Windows.Forms.Timer
         AddHandler o_MyObj.tmr.Tick, AddressOf UpdateEbayItemValues
@@ -588,7 +588,7 @@ Partial Public Class frmMain
                 End If
 
                 txtItemNo.Text = c_MyObjs(nRealObjectIndex).sItemNo
-                wbMain.Navigate(c_MyObjs(nRealObjectIndex).uri1.AbsoluteUri)
+                wbMain.Navigate(c_MyObjs(nRealObjectIndex).uriItemPage.AbsoluteUri)
             End If
         End If
 

@@ -80,18 +80,18 @@ Partial Public Class frmMain
                     ' would shift every later item by one line.
                     Call GetItemSettings(Me.o_MyObj, sReader.ReadLine)
 
-                    Me.o_MyObj.uri1 = New Uri(sReader.ReadLine)
+                    Me.o_MyObj.uriItemPage = New Uri(sReader.ReadLine)
 
-                    Dim sURI2 As String
+                    Dim sItemDetailsUri As String
 
                     ' The request URL is built from o_MyObj.sItemNo, so it has to come after
                     ' anything that sets the item number.
-                    sURI2 = "http://open.api.ebay.com/shopping?callname=GetSingleItem&siteid=" &
+                    sItemDetailsUri = "http://open.api.ebay.com/shopping?callname=GetSingleItem&siteid=" &
                             _sSiteIDCode & "&appid=YOUR_APP_ID&" &
                             "responseencoding=XML&version=" & EBAY_API_VER & "&" &
                             "IncludeSelector=Details,ShippingCosts&ItemID=" & Me.o_MyObj.sItemNo
 
-                    Me.o_MyObj.uri2 = New Uri(sURI2)
+                    Me.o_MyObj.uriItemDetails = New Uri(sItemDetailsUri)
 
                     Me.o_MyObj.nActualGridRow = nCounter
 
@@ -112,7 +112,7 @@ Partial Public Class frmMain
 
                         ' Only items whose refresh timer is running get an immediate first fetch.
                         If Me.o_MyObj.tmr.Enabled Then
-                            Me.o_MyObj.wc.DownloadStringAsync(Me.o_MyObj.uri2)
+                            Me.o_MyObj.wc.DownloadStringAsync(Me.o_MyObj.uriItemDetails)
                         End If
 
                         ' The counter advances only for items that were added successfully.
@@ -262,7 +262,7 @@ Partial Public Class frmMain
 
             ' This flag keeps at most one request in flight per item.
             If Me.o_MyObj.bDocumentCompleted Then
-                Me.o_MyObj.wc.DownloadStringAsync(Me.o_MyObj.uri2)
+                Me.o_MyObj.wc.DownloadStringAsync(Me.o_MyObj.uriItemDetails)
                 Me.o_MyObj.bDocumentCompleted = False
             End If
         Catch ex As Exception

@@ -111,7 +111,7 @@ Partial Public Class frmMain
                 ' url.txt holds two lines per item, in collection order: the settings line, then
                 ' the item URL.
                 swUrl.WriteLine(sSetting)
-                swUrl.WriteLine(obj.uri1.AbsoluteUri)
+                swUrl.WriteLine(obj.uriItemPage.AbsoluteUri)
                 ' The collection is 1-based, so files run from item0001.htm upward. For example,
                 ' item 7 goes to item0007.htm.
                 sItemPath = ".\Items\item" & i.ToString("0000") & ".htm"
@@ -301,7 +301,7 @@ Partial Public Class frmMain
     Private Sub ReloginToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReloginToolStripMenuItem.Click
         Dim i As Integer
         Dim sSiteIDBefore As String
-        Dim sUri2 As String
+        Dim sItemDetailsUri As String
 
         Try
             sSiteIDBefore = _sSiteIDCode
@@ -315,12 +315,12 @@ Partial Public Class frmMain
             If sSiteIDBefore <> _sSiteIDCode Then
                 For i = 1 To c_MyObjs.Count
                     Me.o_MyObj = CType(c_MyObjs.Item(i), MyObjectsClass)
-                    sUri2 = "http://open.api.ebay.com/shopping?callname=GetSingleItem&siteid=" & _sSiteIDCode & _
+                    sItemDetailsUri = "http://open.api.ebay.com/shopping?callname=GetSingleItem&siteid=" & _sSiteIDCode & _
                             "&appid=YOUR-EBAY-APP-ID&responseencoding=XML&version=" & EBAY_API_VER & "&" & _
                             "IncludeSelector=Details,ShippingCosts&ItemID=" & o_MyObj.sItemNo
 
-                    o_MyObj.uri2 = New Uri(sUri2)
-                    If Not o_MyObj.wc.IsBusy Then o_MyObj.wc.DownloadStringAsync(o_MyObj.uri2)
+                    o_MyObj.uriItemDetails = New Uri(sItemDetailsUri)
+                    If Not o_MyObj.wc.IsBusy Then o_MyObj.wc.DownloadStringAsync(o_MyObj.uriItemDetails)
                     o_MyObj.bDocumentCompleted = False
                 Next i
             End If

@@ -36,7 +36,7 @@ Public Class DialogTests
                    Assert.Equal("&Close tester", sButton)
                    Assert.Equal("3", yaBee.modEbay._sSiteIDCode)
                    For Each obj In objs
-                       Assert.Contains("siteid=3&", obj.uri2.AbsoluteUri)
+                       Assert.Contains("siteid=3&", obj.uriItemDetails.AbsoluteUri)
                        Assert.True(Ui.WaitFor(Function() obj.bDocumentCompleted))
                    Next
                End Sub)
