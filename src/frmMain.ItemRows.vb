@@ -578,10 +578,9 @@ Partial Public Class frmMain
         If (e.RowIndex >= 0 And e.ColumnIndex >= 0) Then
             If e.Button = MouseButtons.Left Then
 
-                Dim rowindex As Integer = e.RowIndex
                 Dim nRealObjectIndex As Integer
 
-                nRealObjectIndex = GetObjectIndex(rowindex)
+                nRealObjectIndex = GetObjectIndex(e.RowIndex)
 
                 If nRealObjectIndex = -1 Then
                     Exit Sub

@@ -74,13 +74,12 @@ Partial Public Class frmMain
     Public Sub SaveSettings()
         Dim sColumns As String
         Dim sSetting As String
-        Dim sItemSetting As String
         Dim sItemPath As String
         Dim swUrl As StreamWriter
         Dim swSetting As StreamWriter
         Dim swItemSetting As StreamWriter
         Dim obj As MyObjectsClass
-        Dim i, intCount As Integer
+        Dim i As Integer
 
 
         ' The folder and the URL list are wiped before rewriting, so entries for removed items do
@@ -165,8 +164,6 @@ Partial Public Class frmMain
         Dim sTexts As String
         Dim sWidths As String
         Dim bVisible As Boolean
-        Dim nWidth As Integer
-        Dim sw As Integer
         Dim sColName As String
         Dim srSettings As New StreamReader(".\settings.txt")
         Dim sAllSettings As String
@@ -492,7 +489,6 @@ Partial Public Class frmMain
         If grdMain.RowCount = 0 Then
             Exit Sub
         End If
-        Dim tscm As ToolStripMenuItem
 
         Dim obj As MyObjectsClass = CType(c_MyObjs.Item(GetObjectIndex(grdMain.CurrentRow.Index)), MyObjectsClass)
 

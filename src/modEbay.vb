@@ -59,16 +59,13 @@ Module modEbay
             wbVerifyEbayLogin = New Windows.Forms.WebBrowser
             AddHandler wbVerifyEbayLogin.DocumentCompleted, AddressOf VerifyEbayLogin_DocumentCompleted
         End If
-        Dim dtNow As Date
-        dtNow = Date.Now
         gsUri = "http://offer.ebay.com/ws/eBayISAPI.dll?MakeBid&maxbid=" & dMaxBid.ToString & "&item=" & sItemID
-        wbVerifyEbayLogin.Navigate(gsUri & "&time=" & dtNow.ToLongTimeString)
+        wbVerifyEbayLogin.Navigate(gsUri & "&time=" & Date.Now.ToLongTimeString)
         Return True
 
     End Function
     Private Sub VerifyEbayLogin_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
         Dim sTmp As String
-        Dim dtNow As Date
 
 
         If InStr(sender.DocumentText, "Sign In", CompareMethod.Text) > 0 Then
@@ -95,8 +92,7 @@ Module modEbay
                 End If
             ElseIf bReSigningIn Then
                 bReSigningIn = False
-                dtNow = Date.Now
-                wbVerifyEbayLogin.Navigate(gsUri & "&time=" & dtNow.ToLongTimeString)
+                wbVerifyEbayLogin.Navigate(gsUri & "&time=" & Date.Now.ToLongTimeString)
             Else
                 frmMain.tsslMain.Text = "Login verified. Ready to perform auto-bidding"
             End If
@@ -238,9 +234,8 @@ Module modEbay
         Dim obj As frmMain.MyObjectsClass
         Dim sItemNo As String
         Try
-            Dim sResponseBody As String = e.Result
             Dim xmlDoc As New Xml.XmlDocument
-            xmlDoc.LoadXml(sResponseBody)
+            xmlDoc.LoadXml(e.Result)
 
 
             xmlNodes = xmlDoc.GetElementsByTagName("ItemID")
@@ -282,9 +277,8 @@ Module modEbay
        "&version=" & EBAY_API_VER & _
        "&IncludeSelector=Details" & _
        "&ItemID=" & obj.sItemNo
-        Dim gePreq As New System.Net.WebClient
-        Dim geRequestAddress As New System.Uri(sRequestUrl)
-        sResponseBody = gePreq.DownloadString(geRequestAddress)
+        Dim wcRequest As New System.Net.WebClient
+        sResponseBody = wcRequest.DownloadString(sRequestUrl)
         xmlResult = New Xml.XmlDocument
         xmlResult.LoadXml(sResponseBody)
 
@@ -314,9 +308,8 @@ Module modEbay
        "&version=" & EBAY_API_VER & _
        "&IncludeSelector=Details" & _
        "&ItemID=" & obj.sItemNo
-        Dim gePreq As New System.Net.WebClient
-        Dim geRequestAddress As New System.Uri(sRequestUrl)
-        sResponseBody = gePreq.DownloadString(geRequestAddress)
+        Dim wcRequest As New System.Net.WebClient
+        sResponseBody = wcRequest.DownloadString(sRequestUrl)
         xmlResult = New Xml.XmlDocument
         xmlResult.LoadXml(sResponseBody)
 
