@@ -77,7 +77,7 @@ Partial Public Class frmMain
         Dim sItemPath As String
         Dim swUrl As StreamWriter
         Dim swSetting As StreamWriter
-        Dim swItemSetting As StreamWriter
+        Dim swItemDetails As StreamWriter
         Dim obj As MyObjectsClass
         Dim i As Integer
 
@@ -114,10 +114,10 @@ Partial Public Class frmMain
                 ' The collection is 1-based, so files run from item0001.htm upward. For example,
                 ' item 7 goes to item0007.htm.
                 sItemPath = ".\Items\item" & i.ToString("0000") & ".htm"
-                swItemSetting = File.CreateText(sItemPath)
-                swItemSetting.WriteLine(obj.sXMLItemDetails)
-                swItemSetting.Flush()
-                swItemSetting.Close()
+                swItemDetails = File.CreateText(sItemPath)
+                swItemDetails.WriteLine(obj.sXMLItemDetails)
+                swItemDetails.Flush()
+                swItemDetails.Close()
             Next
             swUrl.Flush()
             swUrl.Close()
