@@ -1,7 +1,7 @@
-''' <summary>Login, settings and Help menu dialogs: J2, J16, J17, J19.</summary>
+''' <summary>Login, settings and Help menu dialogs.</summary>
 Public Class DialogTests
     <Fact>
-    Public Sub J2_TrialKeepsThreeItemsAndSkipsLoginVerification()
+    Public Sub TrialKeepsThreeItemsAndSkipsLoginVerification()
         Ui.Run(Sub()
                    Dim frm = Ui.Start("Trial")
                    Assert.Equal("Trial", yaBee.modEbay._sEbayLogin)
@@ -22,7 +22,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J16_ReloginToAnotherSiteFetchesEveryItemAgain()
+    Public Sub ReloginToAnotherSiteFetchesEveryItemAgain()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Dim objs = {Ui.AddItem(frm, "110004"), Ui.AddItem(frm, "110006")}
@@ -43,7 +43,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J17_GeneralSettingsAreKeptAcrossAStart()
+    Public Sub GeneralSettingsAreKeptAcrossAStart()
         Dim sFolder = Ui.NewFolder()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
@@ -63,7 +63,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub J19_HelpAboutAndPurchase()
+    Public Sub HelpAboutAndPurchase()
         Dim sSeen As New List(Of String)
         Ui.Run(Sub()
                    Dim frm = Ui.Start()

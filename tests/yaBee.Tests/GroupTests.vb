@@ -1,4 +1,4 @@
-''' <summary>Bid groups (J14) and what a new start brings back (J15).</summary>
+''' <summary>Bid groups and what a new start brings back.</summary>
 Public Class GroupTests
     Private Function AddGroup(ByVal frm As yaBee.frmMain, ByVal sName As String, ByVal oColor As Color) As TreeNode
         Ui.Answer(Of yaBee.frmGroupBid)(Sub(f)
@@ -11,7 +11,7 @@ Public Class GroupTests
     End Function
 
     <Fact>
-    Public Sub J14_BidGroups()
+    Public Sub BidGroups()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Dim oCamera = Ui.AddItem(frm, "110004")
@@ -64,7 +64,7 @@ Public Class GroupTests
     End Sub
 
     <Fact>
-    Public Sub J15_ANewStartBringsEverythingBack()
+    Public Sub ANewStartBringsEverythingBack()
         Dim sFolder = Ui.NewFolder()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()

@@ -1,7 +1,7 @@
-''' <summary>The row menu's dialogs: J5, J10-J13.</summary>
+''' <summary>The row menu's dialogs.</summary>
 Public Class ItemDialogTests
     <Fact>
-    Public Sub J5_RemoveAsksYesOrNo()
+    Public Sub RemoveAsksYesOrNo()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Dim obj = Ui.AddItem(frm, "110004")
@@ -29,7 +29,7 @@ Public Class ItemDialogTests
     End Sub
 
     <Fact>
-    Public Sub J10_ItemSettingsApplyToTheItem()
+    Public Sub ItemSettingsApplyToTheItem()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Dim obj = Ui.AddItem(frm, "110004")
@@ -72,7 +72,7 @@ Public Class ItemDialogTests
     End Sub
 
     <Fact>
-    Public Sub J11_AlarmBeforeTheEnd()
+    Public Sub AlarmBeforeTheEnd()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Dim obj = Ui.AddItem(frm, "110004")
@@ -89,7 +89,7 @@ Public Class ItemDialogTests
     End Sub
 
     <Fact>
-    Public Sub J12_AutobidCountsDownAndBidsOnce()
+    Public Sub AutobidCountsDownAndBidsOnce()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Dim obj = Ui.AddItem(frm, "110004")
@@ -112,7 +112,7 @@ Public Class ItemDialogTests
     End Sub
 
     <Fact>
-    Public Sub J12_AutobidFiresWhenARefreshBringsTheTimeLeftPastItsLead()
+    Public Sub AutobidFiresWhenARefreshBringsTheTimeLeftPastItsLead()
         Ui.Run(Sub()
                    Dim frm = Ui.Start("Trial")
                    Dim obj = Ui.AddItem(frm, "110004")
@@ -132,7 +132,7 @@ Public Class ItemDialogTests
     End Sub
 
     <Fact>
-    Public Sub J12_AutobidBelowTheMinimumIsRefused()
+    Public Sub AutobidBelowTheMinimumIsRefused()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Dim obj = Ui.AddItem(frm, "110004")
@@ -150,7 +150,7 @@ Public Class ItemDialogTests
     End Sub
 
     <Fact>
-    Public Sub J13_ManualBidShowsPricesAndRefusesLowAmounts()
+    Public Sub ManualBidShowsPricesAndRefusesLowAmounts()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Ui.AddItem(frm, "110004")

@@ -1,11 +1,11 @@
-''' <summary>Items as the stand-in eBay server serves them: J3, J4, J6-J9, J18.</summary>
+''' <summary>Items as the stand-in eBay server serves them.</summary>
 Public Class ItemTests
     Private Function Cells(ByVal frm As yaBee.frmMain, ByVal obj As yaBee.frmMain.MyObjectsClass, ParamArray sColumns() As String) As String
         Return String.Join("|", sColumns.Select(Function(c) CStr(Ui.RowOf(frm, obj).Cells(c).Value)))
     End Function
 
     <Fact>
-    Public Sub J3_AddAnItem()
+    Public Sub AddAnItem()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    ' The item box is as wide as the designer made it, so it can be typed into.
@@ -37,7 +37,7 @@ Public Class ItemTests
     End Sub
 
     <Fact>
-    Public Sub J4_LiveRefreshShowsNewBidsEndsAndWins()
+    Public Sub LiveRefreshShowsNewBidsEndsAndWins()
         Using New StandIn("timeline.txt")
             Ui.Run(Sub()
                        Dim frm = Ui.Start()
@@ -70,7 +70,7 @@ Public Class ItemTests
     End Sub
 
     <Fact>
-    Public Sub J6_J7_TreeFiltersAndSorting()
+    Public Sub TreeFiltersAndSorting()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    For Each sItem In {"110004", "110006", "110008", "110009", "110005"}
@@ -115,7 +115,7 @@ Public Class ItemTests
     End Sub
 
     <Fact>
-    Public Sub J8_J9_ColumnsAndHistory()
+    Public Sub ColumnsAndHistory()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Dim obj = Ui.AddItem(frm, "110004")
@@ -143,7 +143,7 @@ Public Class ItemTests
     End Sub
 
     <Fact>
-    Public Sub J18_CheckForUpdate()
+    Public Sub CheckForUpdate()
         Ui.Run(Sub()
                    Dim frm = Ui.Start()
                    Ui.Messages.Clear()

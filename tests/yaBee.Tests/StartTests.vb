@@ -8,7 +8,7 @@ Public Class StartTests
     End Function
 
     <Fact>
-    Public Sub J1_StartAsksForLoginFirstThenShowsTheMainWindow()
+    Public Sub StartAsksForLoginFirstThenShowsTheMainWindow()
         Dim sSeen As String = ""
         Ui.Run(Sub()
                    Dim frm As yaBee.frmMain = MainForm()
@@ -28,7 +28,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J1_ExitOnTheLoginClosesTheProgram()
+    Public Sub ExitOnTheLoginClosesTheProgram()
         Dim bClosed As Boolean
         Ui.Run(Sub()
                    Dim frm As yaBee.frmMain = MainForm()
